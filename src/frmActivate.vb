@@ -7,15 +7,15 @@ Public Class frmActivate
     Private Sub btnBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuy.Click
         Select Case MainOptions.Language
             Case "Deutsch"
-                Process.Start("Source\Help\vollvers.html")
+                Open_With_Shell("Source\Help\vollvers.html")
             Case "English"
-                Process.Start("Source\Help\vollvers_eng.html")
+                Open_With_Shell("Source\Help\vollvers_eng.html")
 
             Case "Espanol"
-                Process.Start("Source\Help\vollvers_es.html")
+                Open_With_Shell("Source\Help\vollvers_es.html")
 
             Case Else
-                Process.Start("Source\Help\vollvers.html")
+                Open_With_Shell("Source\Help\vollvers.html")
 
         End Select
 

@@ -27,13 +27,13 @@ Public Class frmAdvertiseFullVersion
             Case "Deutsch"
                 ' A relative path resolves against the current working directory, not the program
                 ' folder, and the shell opens the page with the default handler.
-                System.Diagnostics.Process.Start("Source\Help\vollvers.html")
+                Open_With_Shell("Source\Help\vollvers.html")
             Case "English"
-                System.Diagnostics.Process.Start("Source\Help\vollvers_eng.html")
+                Open_With_Shell("Source\Help\vollvers_eng.html")
             Case "Espanol"
-                System.Diagnostics.Process.Start("Source\Help\vollvers_es.html")
+                Open_With_Shell("Source\Help\vollvers_es.html")
             Case Else
-                System.Diagnostics.Process.Start("Source\Help\vollvers.html")
+                Open_With_Shell("Source\Help\vollvers.html")
         End Select
     End Sub
 

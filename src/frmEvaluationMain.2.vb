@@ -53,7 +53,7 @@ Partial Public Class frmEvaluationMain
     ''' must be set before the form loads, because they pick the chart, options tab and legend
     ''' table.
     ''' </summary>
-    Private Sub frmEvaluationMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmEvaluationMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor = Cursors.WaitCursor
         ' Registers this instance as the evaluation form before any chart code runs.
         FormEvaluation = Me

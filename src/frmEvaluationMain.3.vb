@@ -4,13 +4,8 @@ Partial Public Class frmEvaluationMain
     ' Declaration of variables for data handling main form
     ' ----------------------------------------------------
 
-    Public Property StartDate As Date               ' Start date for evaluation over multiple months
-    Public Property EndDate As Date                 ' Last date of last month of evaluation over multiple months
-    Public Property EvalName As String              ' Type of evaluation (Main, Expenses or Development)
-    Public Property TableName As String             ' Name of underlying data table
-    Public Property NewStart As Boolean             ' Start date has been chaged
 
-    Private Sub dgvLegend_DoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub dgvLegend_DoubleClick(sender As Object, e As MouseEventArgs) Handles dgvLegend.MouseDoubleClick
         Dim i As Integer = 0
         Dim NewFormEvaluationSubCateg As New frmEvaluationSubCateg
         Dim ClickedItem As Integer = -1
@@ -72,7 +67,7 @@ Partial Public Class frmEvaluationMain
 
         ' The current caption decides the direction. A select-all caption checks every row and
         ' flips to the de-select caption; any other caption unchecks every row.
-        If btnSelect.Text = "Alle auswӓhlen" Or btnSelect.Text = "Select all" Then
+        If btnSelect.Text = "Alle auswӓhlen" Or btnSelect.Text = "Select all" Or btnSelect.Text = "Seleccionar todo" Then
             Select_Option = True
             Select Case MainOptions.Language
                 Case "Deutsch"
@@ -325,27 +320,27 @@ Partial Public Class frmEvaluationMain
             Case "Deutsch"
                 ' The help file is given as a relative path, so it is resolved against the current
                 ' working directory.
-                Process.Start("Source\Help\ausw_01.html")
+                Open_With_Shell("Source\Help\ausw_01.html")
             Case "English"
-                Process.Start("Source\Help\ausw_01_eng.html")
+                Open_With_Shell("Source\Help\ausw_01_eng.html")
             Case "Espanol"
-                Process.Start("Source\Help\ausw_01_es.html")
+                Open_With_Shell("Source\Help\ausw_01_es.html")
             Case Else
-                Process.Start("Source\Help\ausw_01.html")
+                Open_With_Shell("Source\Help\ausw_01.html")
         End Select
     End Sub
 
     Private Sub btnContact_Click(sender As Object, e As EventArgs) Handles btnContact.Click
         Select Case MainOptions.Language
             Case "Deutsch"
-                Process.Start("http://www.vendor-de.example/kontakt.php")
+                Open_With_Shell("http://www.vendor-de.example/kontakt.php")
             Case "English"
-                Process.Start("http://www.vendor.example/contact.php")
+                Open_With_Shell("http://www.vendor.example/contact.php")
             ' The Spanish setting opens the English contact page.
             Case "Espanol"
-                Process.Start("http://www.vendor.example/contact.php")
+                Open_With_Shell("http://www.vendor.example/contact.php")
             Case Else
-                Process.Start("http://www.vendor-de.example/kontakt.php")
+                Open_With_Shell("http://www.vendor-de.example/kontakt.php")
         End Select
     End Sub
 

@@ -3,9 +3,6 @@ Imports System.Drawing.Printing
 Partial Public Class frmEvaluationMain
     Inherits System.Windows.Forms.Form
 
-    Public Property StartDate As Date
-    Public Property EndDate As Date
-    Public Property EvalName As String
 
     Private Sub prdEvalMain_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles prdEvalMain.PrintPage
         Dim buffer As Single = 0

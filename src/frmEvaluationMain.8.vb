@@ -7,8 +7,6 @@ Partial Public Class frmEvaluationMain
     ''' <summary>
     ''' Both dates appear in brackets in the printed title.
     ''' </summary>
-    Public Property StartDate As DateTime
-    Public Property EndDate As DateTime
 
 #End Region
 

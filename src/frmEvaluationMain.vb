@@ -95,8 +95,6 @@ Partial Public Class frmEvaluationMain
     Public TableViewEvalInc As DataTable
     Public TableViewEvalExpFix As DataTable
     Public TableViewEvalExpVar As DataTable
-    Private TableMonthlyDistrExpFix As DataTable
-    Private TableMonthlyDistrExpVar As DataTable
     ''' <summary>
     ''' These arrays are Nothing until sized, so indexing them first throws.
     ''' </summary>
@@ -128,8 +126,8 @@ Partial Public Class frmEvaluationMain
     Private PrintBorderTop As Single
     Private PrintBorderBottom As Single
 
-    Private PrintFontNormal As Font
-    Private PrintFontNormal_Bold As Font
+    Private PrintFontNormal As New Font("Microsoft Sans Serif", 8)
+    Private PrintFontNormal_Bold As New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
     Private PrintLineSpacingNormal As Single
     Private PrintLineSpacingNormal_Bold As Single
 

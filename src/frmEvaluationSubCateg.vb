@@ -20,8 +20,8 @@ Public Class frmEvaluationSubCateg
     Private PrintBorderRight As Single
     Private PrintBorderTop As Single
     Private PrintBorderBottom As Single
-    Private PrintFontNormal As Font
-    Private PrintFontNormal_Bold As Font
+    Private PrintFontNormal As New Font("Microsoft Sans Serif", 8)
+    Private PrintFontNormal_Bold As New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
     Private PrintLineSpacingNormal As Single
     Private PrintLineSpacingNormal_Bold As Single
     Private PrintFrame_Head As Rectangle
@@ -214,6 +214,8 @@ Public Class frmEvaluationSubCateg
         End If
 
         'Ausgaben zusammenstellen
+        ReDim Sum_NameCateg(0)
+        ReDim Sum_AmountCateg(0)
         Gruppiere_Kategorien_Prozent(TableViewCateg, Sum_NameCateg, Sum_AmountCateg, FormEvaluation.StartDate, FormEvaluation.EndDate, True)
 
         'Anzuzeigende Kategorien festlegen

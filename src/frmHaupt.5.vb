@@ -231,7 +231,7 @@ Partial Public Class frmHaupt
                             ' wins, so two records with equal name, balance and link always
                             ' resolve to the first.
                             If dgvRewardPoints.Item(0, SelectedRow).Value = TableRewPoints.Rows(i).Item(0) And _
-                                dgvRewardPoints.Item(1, SelectedRow).Value = TableRewPoints.Rows(i).Item(2) And _
+                                CSng(dgvRewardPoints.Item(1, SelectedRow).Value) = TableRewPoints.Rows(i).Item(2) And _
                                 dgvRewardPoints.Item(2, SelectedRow).Value = TableRewPoints.Rows(i).Item(3) Then
                                 VarTableIndex = i
                                 Exit For
@@ -308,7 +308,7 @@ Partial Public Class frmHaupt
                             Try
                                 ' The shell opens the text with its default handler. Any failure
                                 ' is shown as a message box instead of leaving the handler.
-                                Call System.Diagnostics.Process.Start(CStr(dgvRewardPoints(2, i).Value))
+                                Call Open_With_Shell(CStr(dgvRewardPoints(2, i).Value))
                             Catch ex As Exception
                                 MsgBox(ex.Message, , MsgTitle)
                             End Try
@@ -344,7 +344,7 @@ Partial Public Class frmHaupt
                 ' Same matching rule as in the Enter handler. Table items 1 and 4 are not shown in
                 ' the grid and can only be reached through the matched table row.
                 If dgvRewardPoints.Item(0, dgvRewardPoints.SelectedRows(0).Index).Value = TableRewPoints.Rows(i).Item(0) And _
-                    dgvRewardPoints.Item(1, dgvRewardPoints.SelectedRows(0).Index).Value = TableRewPoints.Rows(i).Item(2) And _
+                    CSng(dgvRewardPoints.Item(1, dgvRewardPoints.SelectedRows(0).Index).Value) = TableRewPoints.Rows(i).Item(2) And _
                     dgvRewardPoints.Item(2, dgvRewardPoints.SelectedRows(0).Index).Value = TableRewPoints.Rows(i).Item(3) Then
                     VarTableIndex = i
                     Exit For

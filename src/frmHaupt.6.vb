@@ -468,10 +468,10 @@ Partial Public Class frmHaupt
             ' Espanol uses the English registration page. Any unrecognised language falls back to
             ' the German page.
             Select Case lan
-                Case Is = "Deutsch" : Process.Start("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=de")
-                Case Is = "English" : Process.Start("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=en")
-                Case Is = "Espanol" : Process.Start("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=en")
-                Case Else : Process.Start("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=de")
+                Case Is = "Deutsch" : Open_With_Shell("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=de")
+                Case Is = "English" : Open_With_Shell("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=en")
+                Case Is = "Espanol" : Open_With_Shell("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=en")
+                Case Else : Open_With_Shell("http://www.vendor-site.example/php/registration/register.php?softw=HB&lan=de")
             End Select
         Catch ex As Exception
             ' A failure to start the browser is shown to the user instead of ending the handler
@@ -487,10 +487,10 @@ Partial Public Class frmHaupt
         Dim lan As String = MainOptions.Language
         ' Espanol shares the English contact page. Unknown languages get the German page.
         Select Case lan
-            Case Is = "Deutsch" : Process.Start("http://www.vendor-site-de.example/kontakt.php")
-            Case Is = "English" : Process.Start("http://www.vendor-site.example/contact.php")
-            Case Is = "Espanol" : Process.Start("http://www.vendor-site.example/contact.php")
-            Case Else : Process.Start("http://www.vendor-site-de.example/kontakt.php")
+            Case Is = "Deutsch" : Open_With_Shell("http://www.vendor-site-de.example/kontakt.php")
+            Case Is = "English" : Open_With_Shell("http://www.vendor-site.example/contact.php")
+            Case Is = "Espanol" : Open_With_Shell("http://www.vendor-site.example/contact.php")
+            Case Else : Open_With_Shell("http://www.vendor-site-de.example/kontakt.php")
         End Select
 
     End Sub
@@ -513,10 +513,10 @@ Partial Public Class frmHaupt
         Select Case lan
             ' The relative path is resolved against the process working directory, not the
             ' executable folder. Unknown languages open the German index.
-            Case Is = "Deutsch" : Process.Start("Source\Help\index.html")
-            Case Is = "English" : Process.Start("Source\Help\index_eng.html")
-            Case Is = "Espanol" : Process.Start("Source\Help\index_es.html")
-            Case Else : Process.Start("Source\Help\index.html")
+            Case Is = "Deutsch" : Open_With_Shell("Source\Help\index.html")
+            Case Is = "English" : Open_With_Shell("Source\Help\index_eng.html")
+            Case Is = "Espanol" : Open_With_Shell("Source\Help\index_es.html")
+            Case Else : Open_With_Shell("Source\Help\index.html")
         End Select
 
     End Sub

@@ -107,14 +107,14 @@ Public Class frmMainPrint
     Private Index_Tab As Integer
 
     'relatives Maß der Kopfhöhe
-    Private RelKopfHoehe As Single
+    Private RelKopfHoehe As Single = 1.5
     'relatives Maß des Zeilenabstands
-    Private RelLineSpacing As Single
+    Private RelLineSpacing As Single = DefaultPrintLineSpacingFactor
 
     'Spaltenbreiten der Tabelle; PrintColumnWidth(x) = Spaltenbreite Spalte(x+1)
     'wird in "prdMainPrint_PrintPage" festgelegt, um unnötige Berechnungen in jedem
     'Schleifendurchlauf zu vermeiden...
-    Private PrintColumnWidth() As Single
+    Private PrintColumnWidth(4) As Single
 
     'Zähler von Druckseiten
     Private Page As Single
@@ -146,22 +146,22 @@ Public Class frmMainPrint
 
     'Schriftarten für den Ausdruck
     'Schriftgröße 10
-    Private DruckFontGross As Font
+    Private DruckFontGross As New Font("Microsoft Sans Serif", 10)
     'Schriftgröße 10 - fett
-    Private DruckFontGross_Fett As Font
+    Private DruckFontGross_Fett As New Font("Microsoft Sans Serif", 10, FontStyle.Bold)
     'Schriftgröße 8
-    Private DruckFontMittel As Font
+    Private DruckFontMittel As New Font("Microsoft Sans Serif", 8)
     'Schriftgröße 8 - fett
-    Private DruckFontMittel_Fett As Font
+    Private DruckFontMittel_Fett As New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
     'Schriftgröße 6
-    Private DruckFontKlein As Font
+    Private DruckFontKlein As New Font("Microsoft Sans Serif", 6)
 
     'Tabellennamen in deutsch
-    Private TabName_Deutsch() As String
+    Private TabName_Deutsch(2) As String
     'Tabellennamen in english
-    Private TabName_English() As String
+    Private TabName_English(2) As String
     'Tabellennamen in espanol
-    Private TabName_Espanol() As String
+    Private TabName_Espanol(2) As String
 
 #End Region
 
@@ -1349,7 +1349,7 @@ Public Class frmMainPrint
         ' balance row.
         Graphic.DrawLine(FontColorBlack, _
                          PositionX, PositionY, _
-                         Me.PrintFrame_Overview.Right - Me.PrintWidth * 0.02, PositionY)
+                         CSng(Me.PrintFrame_Overview.Right - Me.PrintWidth * 0.02), PositionY)
 
 
         PositionX = Me.PrintFrame_Overview.Left + _
@@ -1652,7 +1652,7 @@ Public Class frmMainPrint
                 ' above.
                 Graph.DrawLine(Pens.Gray, _
                                Me.X_Start, Me.Y_Start, _
-                               Me.PrintFrame_Overview.Right - Me.PrintWidth * 0.02, Me.Y_Start)
+                               CSng(Me.PrintFrame_Overview.Right - Me.PrintWidth * 0.02), Me.Y_Start)
 
                 Me.Y_Start = Me.Y_Start + Me.PrintLineSpacingNormal_Bold * 0.25
                 '------------------------------------------------------------------------------
@@ -1793,9 +1793,9 @@ Public Class frmMainPrint
 
                     'SPALTE 2
                     Graph.FillRectangle(Brushes.White, _
-                                        Me.PrintFrame_TablePage1.Right - _
-                                        Me.PrintFrame_TablePage1.Width / 2, Me.Y_Start, _
-                                        Me.PrintFrame_TablePage1.Width / 2, _
+                                        CSng(Me.PrintFrame_TablePage1.Right - _
+                                        Me.PrintFrame_TablePage1.Width / 2), Me.Y_Start, _
+                                        CSng(Me.PrintFrame_TablePage1.Width / 2), _
                                         Graph.MeasureString("X", DruckFontMittel).Height)
 
                     ' The white box just drawn covers the right half of the line and hides any
@@ -2131,7 +2131,7 @@ Public Class frmMainPrint
 
                 Graph.DrawLine(Pens.Gray, _
                                Me.X_Start, Me.Y_Start, _
-                               Me.PrintFrame_Overview.Right - Me.PrintWidth * 0.02, Me.Y_Start)
+                               CSng(Me.PrintFrame_Overview.Right - Me.PrintWidth * 0.02), Me.Y_Start)
 
                 Me.Y_Start = Me.Y_Start + Me.PrintLineSpacingNormal_Bold * 0.25
 
@@ -2525,16 +2525,16 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    Me.EvalSumInc / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                    tmpRectUebersGeometrie.Height * 0.8 - Diagramm_Schatten)
+                                    CSng(Me.EvalSumInc / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                    tmpRectUebersGeometrie.Height * 0.8 - Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushInc, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumInc / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Me.EvalSumInc / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
             ' Loss layout. The value axis spans RoundUpMax + |RoundUpMin| over 80% of the frame
             ' height, with 10% kept free below. A bar's top is placed at value + |min| on that
             ' axis and its height is the value alone, so the bar stands on the zero line. Example:
@@ -2544,8 +2544,8 @@ Public Class frmMainPrint
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumInc / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Me.EvalSumInc / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
 
             'Text - Einnahmen
             Me.Y_Start = 0.02 * tmpRectUebersGeometrie.Height + _
@@ -2573,16 +2573,16 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    Me.EvalSumExpFix / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                    tmpRectUebersGeometrie.Height * 0.8 - Diagramm_Schatten)
+                                    CSng(Me.EvalSumExpFix / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                    tmpRectUebersGeometrie.Height * 0.8 - Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushExpFix, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpFix / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Me.EvalSumExpFix / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
             ' Bars are one step apart, where step = (width - 2 * spacing) / 3, spacing is 17% and
             ' bar width is 12% of the frame width. Example with width 600: the first bar starts at
             ' 102 - 36 = 66, the others at 198, 330 and 462. The last bar ends at 534, inside the
@@ -2590,8 +2590,8 @@ Public Class frmMainPrint
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpFix / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Me.EvalSumExpFix / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
 
             'Text - fixe Ausgaben
             Me.Y_Start = 0.02 * tmpRectUebersGeometrie.Height + _
@@ -2618,21 +2618,21 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    Me.EvalSumExpVar / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                    tmpRectUebersGeometrie.Height * 0.8 - Diagramm_Schatten)
+                                    CSng(Me.EvalSumExpVar / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                    tmpRectUebersGeometrie.Height * 0.8 - Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushExpVar, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpVar / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Me.EvalSumExpVar / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpVar / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Me.EvalSumExpVar / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
 
             'Text - variable Ausgaben
             Me.Y_Start = 0.02 * tmpRectUebersGeometrie.Height + _
@@ -2660,21 +2660,21 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start, _
                                     Diagramm_Spalte_Width, _
-                                    Math.Abs(RoundUpMin) / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                    tmpRectUebersGeometrie.Height * 0.8 + Diagramm_Schatten)
+                                    CSng(Math.Abs(RoundUpMin) / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                    tmpRectUebersGeometrie.Height * 0.8 + Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushProfit_Loss, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Math.Abs(RoundUpMin) / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Math.Abs(RoundUpMin) / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Math.Abs(RoundUpMin) / (RoundUpMax + Math.Abs(RoundUpMin)) * _
-                                tmpRectUebersGeometrie.Height * 0.8)
+                                CSng(Math.Abs(RoundUpMin) / (RoundUpMax + Math.Abs(RoundUpMin)) * _
+                                tmpRectUebersGeometrie.Height * 0.8))
 
             'Text - Fehlbetrag
             Me.Y_Start = tmpRectUebersGeometrie.Bottom - _
@@ -2783,22 +2783,22 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    Me.EvalSumInc / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
-                                    Diagramm_Schatten)
+                                    CSng(Me.EvalSumInc / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
+                                    Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushInc, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumInc / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng(Me.EvalSumInc / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
             ' Profit layout. The zero line is 10% above the frame bottom, and bar height = value /
             ' RoundUpMax * 80% of the frame height. Example: income 1000, fixed 300, variable 200,
             ' surplus 500, frame height 300. The bars are 240, 72, 48 and 120 tall.
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumInc / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng(Me.EvalSumInc / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
 
             'Text - Einnahmen
             Me.Y_Start = tmpRectUebersGeometrie.Top + _
@@ -2820,19 +2820,19 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    Me.EvalSumExpFix / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
-                                    Diagramm_Schatten)
+                                    CSng(Me.EvalSumExpFix / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
+                                    Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushExpFix, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpFix / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng(Me.EvalSumExpFix / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpFix / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng(Me.EvalSumExpFix / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
 
             'Text - fixe Ausgaben
             Me.Y_Start = tmpRectUebersGeometrie.Top + _
@@ -2853,19 +2853,19 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    Me.EvalSumExpVar / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
-                                    Diagramm_Schatten)
+                                    CSng(Me.EvalSumExpVar / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
+                                    Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushExpVar, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpVar / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng(Me.EvalSumExpVar / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                Me.EvalSumExpVar / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng(Me.EvalSumExpVar / RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
 
             'Text - variable Ausgaben
             Me.Y_Start = tmpRectUebersGeometrie.Top + _
@@ -2887,24 +2887,24 @@ Public Class frmMainPrint
                 Graph.FillRectangle(Brushes.Gray, _
                                     Me.X_Start + Diagramm_Schatten, Me.Y_Start + Diagramm_Schatten, _
                                     Diagramm_Spalte_Width, _
-                                    (Me.EvalSumInc - Me.EvalSumExpVar - Me.EvalSumExpFix) / _
+                                    CSng((Me.EvalSumInc - Me.EvalSumExpVar - Me.EvalSumExpFix) / _
                                     RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height - _
-                                    Diagramm_Schatten)
+                                    Diagramm_Schatten))
             End If
 
             'Spalten einsetzen + aufrunden -> normieren auf einen 80%-igen Wert (-> 0.8)
             Graph.FillRectangle(ColumnBrushProfit_Loss, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                (Me.EvalSumInc - Me.EvalSumExpVar - Me.EvalSumExpFix) / _
-                                RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng((Me.EvalSumInc - Me.EvalSumExpVar - Me.EvalSumExpFix) / _
+                                RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
             ' The fourth bar is the surplus. In this branch it is 0 or above, since a negative
             ' balance would have made RoundUpMin negative.
             Graph.DrawRectangle(PenColor, _
                                 Me.X_Start, Me.Y_Start, _
                                 Diagramm_Spalte_Width, _
-                                (Me.EvalSumInc - Me.EvalSumExpVar - Me.EvalSumExpFix) / _
-                                RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height)
+                                CSng((Me.EvalSumInc - Me.EvalSumExpVar - Me.EvalSumExpFix) / _
+                                RoundUpMax * 0.8 * tmpRectUebersGeometrie.Height))
 
             'Text - Überschuss
             Me.Y_Start = tmpRectUebersGeometrie.Top + _
@@ -3202,12 +3202,12 @@ Public Class frmMainPrint
                     ' a square of 65% of the frame height, placed 7% of the width in and 10% of
                     ' the height down.
                     Graph.FillPie(PieBrush, _
-                                  Rect.Left + Rect.Width * 0.07, Rect.Top + Rect.Height * 0.1, _
-                                  Rect.Height * 0.65, Rect.Height * 0.65, _
+                                  CSng(Rect.Left + Rect.Width * 0.07), CSng(Rect.Top + Rect.Height * 0.1), _
+                                  CSng(Rect.Height * 0.65), CSng(Rect.Height * 0.65), _
                                   Angle_Start, Angle_End - Angle_Start)
                     Graph.DrawPie(PenColor, _
-                                  Rect.Left + Rect.Width * 0.07, Rect.Top + Rect.Height * 0.1, _
-                                  Rect.Height * 0.65, Rect.Height * 0.65, _
+                                  CSng(Rect.Left + Rect.Width * 0.07), CSng(Rect.Top + Rect.Height * 0.1), _
+                                  CSng(Rect.Height * 0.65), CSng(Rect.Height * 0.65), _
                                   Angle_Start, Angle_End - Angle_Start)
 
                     'Aktualisieren der Winkel-Variable
@@ -3222,16 +3222,16 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(PieBrush, _
-                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
                         ' Legend rows step down by 8% of the frame height and stop while two steps
                         ' still fit above the bottom. The remaining entries get one "...and more"
                         ' line, but slices are still drawn for every entry.
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         'Beschreibung einfügen
                         LegendText(0) = Me.Sum_NameInc(i) & ": "
@@ -3447,12 +3447,12 @@ Public Class frmMainPrint
                     '*** Abbildung der Tortenanteile...
                     PieBrush.Color = GraphicOptions.DistributionColors(Index_Color)
                     Graph.FillPie(PieBrush, _
-                                  Rect.Left + Rect.Width * 0.07, Rect.Top + Rect.Height * 0.1, _
-                                  Rect.Height * 0.65, Rect.Height * 0.65, _
+                                  CSng(Rect.Left + Rect.Width * 0.07), CSng(Rect.Top + Rect.Height * 0.1), _
+                                  CSng(Rect.Height * 0.65), CSng(Rect.Height * 0.65), _
                                   Angle_Start, Angle_End - Angle_Start)
                     Graph.DrawPie(PenColor, _
-                                  Rect.Left + Rect.Width * 0.07, Rect.Top + Rect.Height * 0.1, _
-                                  Rect.Height * 0.65, Rect.Height * 0.65, _
+                                  CSng(Rect.Left + Rect.Width * 0.07), CSng(Rect.Top + Rect.Height * 0.1), _
+                                  CSng(Rect.Height * 0.65), CSng(Rect.Height * 0.65), _
                                   Angle_Start, Angle_End - Angle_Start)
 
                     'Aktualisieren der Winkel-Variable
@@ -3467,13 +3467,13 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(PieBrush, _
-                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         'Beschreibung einfügen
                         LegendText(0) = Me.Sum_NameExpFix(i) & ": "
@@ -3681,12 +3681,12 @@ Public Class frmMainPrint
                     '*** Abbildung der Tortenanteile...
                     PieBrush.Color = GraphicOptions.DistributionColors(Index_Color)
                     Graph.FillPie(PieBrush, _
-                                  Rect.Left + Rect.Width * 0.07, Rect.Top + Rect.Height * 0.1, _
-                                  Rect.Height * 0.65, Rect.Height * 0.65, _
+                                  CSng(Rect.Left + Rect.Width * 0.07), CSng(Rect.Top + Rect.Height * 0.1), _
+                                  CSng(Rect.Height * 0.65), CSng(Rect.Height * 0.65), _
                                   Angle_Start, Angle_End - Angle_Start)
                     Graph.DrawPie(PenColor, _
-                                  Rect.Left + Rect.Width * 0.07, Rect.Top + Rect.Height * 0.1, _
-                                  Rect.Height * 0.65, Rect.Height * 0.65, _
+                                  CSng(Rect.Left + Rect.Width * 0.07), CSng(Rect.Top + Rect.Height * 0.1), _
+                                  CSng(Rect.Height * 0.65), CSng(Rect.Height * 0.65), _
                                   Angle_Start, Angle_End - Angle_Start)
 
                     'Aktualisieren der Winkel-Variable
@@ -3701,13 +3701,13 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(PieBrush, _
-                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         'Beschreibung einfügen
                         LegendText(0) = Me.Sum_NameExpVar(i) & ": "
@@ -4063,8 +4063,8 @@ Public Class frmMainPrint
                         Graph.FillRectangle(Brushes.Gray, _
                                             CSng(Me.X_Start + Diagramm_Balken_Offset), Me.Y_Start + Diagramm_Balken_Offset, _
                                             Diagramm_Balken_Width, _
-                                            Me.Sum_AmountInc(i) / Max_Value * _
-                                            Rect.Height * 0.75 - Diagramm_Balken_Offset)
+                                            CSng(Me.Sum_AmountInc(i) / Max_Value * _
+                                            Rect.Height * 0.75 - Diagramm_Balken_Offset))
 
                     End If
                     '------------------------------------------------------------------------------
@@ -4074,11 +4074,11 @@ Public Class frmMainPrint
                     Graph.FillRectangle(ColumnBrush, _
                                         Me.X_Start, Me.Y_Start, _
                                         Diagramm_Balken_Width, _
-                                        Me.Sum_AmountInc(i) / Max_Value * Rect.Height * 0.75)
+                                        CSng(Me.Sum_AmountInc(i) / Max_Value * Rect.Height * 0.75))
                     Graph.DrawRectangle(PenColor, _
                                         Me.X_Start, Me.Y_Start, _
                                         Diagramm_Balken_Width, _
-                                        Me.Sum_AmountInc(i) / Max_Value * Rect.Height * 0.75)
+                                        CSng(Me.Sum_AmountInc(i) / Max_Value * Rect.Height * 0.75))
                     '------------------------------------------------------------------------------
                     '*** Werteinformation
                     '------------------------------------------------------------------------------
@@ -4103,21 +4103,21 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(ColumnBrush, _
-                                            CSng(Rect.Left + _
+                                            CSng(CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         ' The legend sits right of the axis at 66% of the width. Rows step by 8%
                         ' of the height until two steps are left, then one "...and more" line
                         ' follows.
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(Rect.Left + _
+                                            CSng(CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         'Beschreibung einfügen
                         LegendText(0) = Me.Sum_NameInc(i) & ": "
@@ -4309,8 +4309,8 @@ Public Class frmMainPrint
                         Graph.FillRectangle(Brushes.Gray, _
                                             CSng(Me.X_Start + Diagramm_Balken_Offset), Me.Y_Start + Diagramm_Balken_Offset, _
                                             Diagramm_Balken_Width, _
-                                            Me.Sum_AmountExpFix(i) / Max_Value * _
-                                            Rect.Height * 0.75 - Diagramm_Balken_Offset)
+                                            CSng(Me.Sum_AmountExpFix(i) / Max_Value * _
+                                            Rect.Height * 0.75 - Diagramm_Balken_Offset))
 
                     End If
                     '------------------------------------------------------------------------------
@@ -4320,11 +4320,11 @@ Public Class frmMainPrint
                     Graph.FillRectangle(ColumnBrush, _
                                         Me.X_Start, Me.Y_Start, _
                                         Diagramm_Balken_Width, _
-                                        Me.Sum_AmountExpFix(i) / Max_Value * Rect.Height * 0.75)
+                                        CSng(Me.Sum_AmountExpFix(i) / Max_Value * Rect.Height * 0.75))
                     Graph.DrawRectangle(PenColor, _
                                         Me.X_Start, Me.Y_Start, _
                                         Diagramm_Balken_Width, _
-                                        Me.Sum_AmountExpFix(i) / Max_Value * Rect.Height * 0.75)
+                                        CSng(Me.Sum_AmountExpFix(i) / Max_Value * Rect.Height * 0.75))
                     '------------------------------------------------------------------------------
                     '*** Werteinformation
                     '------------------------------------------------------------------------------
@@ -4347,18 +4347,18 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(ColumnBrush, _
-                                            CSng(Rect.Left + _
+                                            CSng(CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(Rect.Left + _
+                                            CSng(CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         'Beschreibung einfügen
                         LegendText(0) = Me.Sum_NameExpFix(i) & ": "
@@ -4545,8 +4545,8 @@ Public Class frmMainPrint
                         Graph.FillRectangle(Brushes.Gray, _
                                             CSng(Me.X_Start + Diagramm_Balken_Offset), Me.Y_Start + Diagramm_Balken_Offset, _
                                             Diagramm_Balken_Width, _
-                                            Me.Sum_AmountExpVar(i) / Max_Value * _
-                                            Rect.Height * 0.75 - Diagramm_Balken_Offset)
+                                            CSng(Me.Sum_AmountExpVar(i) / Max_Value * _
+                                            Rect.Height * 0.75 - Diagramm_Balken_Offset))
 
                     End If
                     '------------------------------------------------------------------------------
@@ -4556,11 +4556,11 @@ Public Class frmMainPrint
                     Graph.FillRectangle(ColumnBrush, _
                                         Me.X_Start, Me.Y_Start, _
                                         Diagramm_Balken_Width, _
-                                        Me.Sum_AmountExpVar(i) / Max_Value * Rect.Height * 0.75)
+                                        CSng(Me.Sum_AmountExpVar(i) / Max_Value * Rect.Height * 0.75))
                     Graph.DrawRectangle(PenColor, _
                                         Me.X_Start, Me.Y_Start, _
                                         Diagramm_Balken_Width, _
-                                        Me.Sum_AmountExpVar(i) / Max_Value * Rect.Height * 0.75)
+                                        CSng(Me.Sum_AmountExpVar(i) / Max_Value * Rect.Height * 0.75))
                     '------------------------------------------------------------------------------
                     '*** Werteinformation
                     '------------------------------------------------------------------------------
@@ -4583,18 +4583,18 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(ColumnBrush, _
-                                            CSng(Rect.Left + _
+                                            CSng(CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(Rect.Left + _
+                                            CSng(CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
-                                            Rect.Width * 0.04, _
-                                            Rect.Height * 0.03)
+                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                            CSng(Rect.Width * 0.04), _
+                                            CSng(Rect.Height * 0.03))
 
                         'Beschreibung einfügen
                         LegendText(0) = Me.Sum_NameExpVar(i) & ": "

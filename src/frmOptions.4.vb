@@ -286,17 +286,17 @@ Partial Public Class frmOptions
             ' this dialog does not affect the link yet.
             Select Case MainOptions.Language
                 Case "Deutsch"
-                    Process.Start("http://www.google.de/#hl=en&sclient=psy-ab&q=aktuelle+umrechnungskurse&oq=aktuelle+umrechnungskurse&gs_l=hp.3..0j0i30l3.3388.4833.2.5235.9.9.0.0.0.2.149.1025.1j8.9.0...0.0...1c.gI9ctYCMitw&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&fp=7e93ace83f0dad9b&biw=1920&bih=934")
+                    Open_With_Shell("http://www.google.de/#hl=en&sclient=psy-ab&q=aktuelle+umrechnungskurse&oq=aktuelle+umrechnungskurse&gs_l=hp.3..0j0i30l3.3388.4833.2.5235.9.9.0.0.0.2.149.1025.1j8.9.0...0.0...1c.gI9ctYCMitw&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&fp=7e93ace83f0dad9b&biw=1920&bih=934")
 
                 Case "English"
-                    Process.Start("http://www.google.ca/#hl=en&sclient=psy-ab&q=current+exchange+rates&oq=current+exchange+rates&gs_l=hp.3..0l4.5636.11539.0.11785.28.14.3.11.11.0.210.1628.7j6j1.14.0...0.0...1c.rv5nVN3Ue-A&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&fp=e8e9168be5b85b86&biw=1920&bih=934")
+                    Open_With_Shell("http://www.google.ca/#hl=en&sclient=psy-ab&q=current+exchange+rates&oq=current+exchange+rates&gs_l=hp.3..0l4.5636.11539.0.11785.28.14.3.11.11.0.210.1628.7j6j1.14.0...0.0...1c.rv5nVN3Ue-A&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&fp=e8e9168be5b85b86&biw=1920&bih=934")
 
                 Case "Espanol"
-                    Process.Start("http://www.google.es/#hl=en&tbo=d&output=search&sclient=psy-ab&q=Tasa+de+cambio&oq=Tasa+de+cambio&gs_l=hp.3..0l4.13609.15353.0.15583.2.2.0.0.0.0.78.152.2.2.0.les%3B..0.0...1c.1.3.psy-ab.3nEsIhMBGh4&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&bvm=bv.42553238,d.aWc&fp=2b304979f2f46b00&biw=1920&bih=934")
+                    Open_With_Shell("http://www.google.es/#hl=en&tbo=d&output=search&sclient=psy-ab&q=Tasa+de+cambio&oq=Tasa+de+cambio&gs_l=hp.3..0l4.13609.15353.0.15583.2.2.0.0.0.0.78.152.2.2.0.les%3B..0.0...1c.1.3.psy-ab.3nEsIhMBGh4&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&bvm=bv.42553238,d.aWc&fp=2b304979f2f46b00&biw=1920&bih=934")
 
 
                 Case Else
-                    Process.Start("http://www.google.de/#hl=en&sclient=psy-ab&q=aktuelle+umrechnungskurse&oq=aktuelle+umrechnungskurse&gs_l=hp.3..0j0i30l3.3388.4833.2.5235.9.9.0.0.0.2.149.1025.1j8.9.0...0.0...1c.gI9ctYCMitw&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&fp=7e93ace83f0dad9b&biw=1920&bih=934")
+                    Open_With_Shell("http://www.google.de/#hl=en&sclient=psy-ab&q=aktuelle+umrechnungskurse&oq=aktuelle+umrechnungskurse&gs_l=hp.3..0j0i30l3.3388.4833.2.5235.9.9.0.0.0.2.149.1025.1j8.9.0...0.0...1c.gI9ctYCMitw&pbx=1&bav=on.2,or.r_gc.r_pw.r_qf.&fp=7e93ace83f0dad9b&biw=1920&bih=934")
 
             End Select
 

@@ -362,9 +362,8 @@ Partial Public Class frmOptions
 
         If Not IsNothing(KategTyp) Then
             For IndexCateg = 0 To UBound(KategTyp)
-                ' Only categories with at least two real subcategories are checked, the same limit
-                ' the subcategory sort uses.
-                If UBound(KategTyp(IndexCateg).SubCateg) > 1 Then
+                ' Only categories with as many real subcategories as the list shows are checked.
+                If UBound(KategTyp(IndexCateg).SubCateg) = lstSubCateg.Items.Count Then
                     For IndexSubCateg = 0 To UBound(KategTyp(IndexCateg).SubCateg) - 1
                         ' The first differing entry ends the check for this category.
                         If KategTyp(IndexCateg).SubCateg(IndexSubCateg) = lstSubCateg.Items(IndexSubCateg) Then

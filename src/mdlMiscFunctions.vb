@@ -1287,4 +1287,149 @@ Module mdlMiscFunctions
 
     End Sub
 
+    ''' <summary>
+    ''' Sets StartDate and EndDate (both inclusive, EndDate is the last day itself) from the period
+    ''' chosen in Period: 0 the month of the date on the main window's dtpDate, 1 its year, 2 all
+    ''' data (earliest to latest date in TableIncome, TableExpFix and TableExpVar), 3 user defined.
+    ''' With NewDetermination False the dates handed in are kept, e.g. the range the main window
+    ''' handed over to a window that has just been opened.
+    ''' </summary>
+    Public Sub Determine_StartEndDates(ByRef StartDate As Date, _
+                                       ByRef EndDate As Date, _
+                                       ByVal Period As ComboBox, _
+                                       ByVal NewDetermination As Boolean)
+
+        'Variables
+        Dim SelDate As Date
+        Dim Table As DataTable
+        Dim Row As DataRow
+        Dim FirstDate As Date
+        Dim LastDate As Date
+        Dim DateFound As Boolean = False
+
+        'End of Variables
+
+        'Übergebene Daten (z.B. Zeitraum des Hauptfensters) beibehalten
+        If Not NewDetermination Then Exit Sub
+
+        'Gewähltes Datum im Hauptfenster
+        SelDate = FormMain.dtpDate.Value.Date
+
+        Select Case Period.SelectedIndex
+
+            Case 0  'gewählter Monat: erster bis letzter Tag des Monats
+                StartDate = New Date(SelDate.Year, SelDate.Month, 1)
+                EndDate = New Date(SelDate.Year, SelDate.Month, Date.DaysInMonth(SelDate.Year, SelDate.Month))
+
+            Case 1  'gewähltes Jahr: 1. Januar bis 31. Dezember
+                StartDate = New Date(SelDate.Year, 1, 1)
+                EndDate = New Date(SelDate.Year, 12, 31)
+
+            Case 2  'alle Daten: frühestes bis spätestes Datum (Spalte 2) der drei Tabellen
+                For Each Table In New DataTable() {TableIncome, TableExpFix, TableExpVar}
+                    For Each Row In Table.Rows
+                        If Not DateFound Then
+                            FirstDate = Row(2)
+                            LastDate = Row(2)
+                            DateFound = True
+                        End If
+                        If Row(2) < FirstDate Then FirstDate = Row(2)
+                        If Row(2) > LastDate Then LastDate = Row(2)
+                    Next
+                Next
+                ' Without any entry the dates handed in stay.
+                If DateFound Then
+                    StartDate = FirstDate
+                    EndDate = LastDate
+                End If
+
+                'Case 3 benutzerdefiniert: die übergebenen Daten bleiben erhalten
+        End Select
+
+    End Sub
+    'End of Sub&Function
+
+    ''' <summary>
+    ''' Keeps Text a valid amount: only digits and one decimal separator of the current culture
+    ''' (the one CSng and Format use) stay, every other character and every later separator is
+    ''' removed. CaretPosition moves back by one for each removed character before it.
+    ''' </summary>
+    Public Sub Kontr_TextBox_Zahl(ByRef Text As String, ByRef CaretPosition As Integer)
+
+        'Variables
+        Dim DecSeparator As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        Dim NewText As String = ""
+        Dim NewPosition As Integer = CaretPosition
+        Dim SeparatorFound As Boolean = False
+        Dim Index As Integer
+        Dim Zeichen As String
+
+        'End of Variables
+
+        For Index = 0 To Len(Text) - 1
+            Zeichen = Text.Substring(Index, 1)
+            If Zeichen >= "0" And Zeichen <= "9" Then
+                NewText = NewText & Zeichen
+            ElseIf Zeichen = DecSeparator And Not SeparatorFound Then
+                NewText = NewText & Zeichen
+                SeparatorFound = True
+            Else
+                'Zeichen entfernen, Cursor zurücksetzen falls es vor dem Cursor stand
+                If Index < CaretPosition Then NewPosition = NewPosition - 1
+            End If
+        Next
+
+        Text = NewText
+        CaretPosition = NewPosition
+
+    End Sub
+    'End of Sub&Function
+
+    ''' <summary>
+    ''' Removes every character given in PreventChars from Text. CaretPosition moves back by one
+    ''' for each removed character before it.
+    ''' </summary>
+    Public Sub Kontr_TextBox_PreventChar(ByRef Text As String, _
+                                         ByRef CaretPosition As Integer, _
+                                         ByVal ParamArray PreventChars() As String)
+
+        'Variables
+        Dim NewText As String = ""
+        Dim NewPosition As Integer = CaretPosition
+        Dim Index As Integer
+        Dim Zeichen As String
+
+        'End of Variables
+
+        For Index = 0 To Len(Text) - 1
+            Zeichen = Text.Substring(Index, 1)
+            If Array.IndexOf(PreventChars, Zeichen) > -1 Then
+                'Zeichen entfernen, Cursor zurücksetzen falls es vor dem Cursor stand
+                If Index < CaretPosition Then NewPosition = NewPosition - 1
+            Else
+                NewText = NewText & Zeichen
+            End If
+        Next
+
+        Text = NewText
+        CaretPosition = NewPosition
+
+    End Sub
+    'End of Sub&Function
+
+    ''' <summary>
+    ''' Hands a page (path relative to the working folder) or a web address on to the desktop's
+    ''' opener. Under Mono, Process.Start of a document fails, so xdg-open is started directly there.
+    ''' </summary>
+    Public Sub Open_With_Shell(ByVal Target As String)
+        If Environment.OSVersion.Platform <> PlatformID.Unix Then
+            Process.Start(Target)
+            Exit Sub
+        End If
+        If Not Target.Contains("://") Then Target = IO.Path.GetFullPath(Target.Replace("\", "/"))
+        ' Mono splits the arguments like a shell: the target is quoted, its \ and " escaped.
+        Process.Start(New ProcessStartInfo("xdg-open", """" & Target.Replace("\", "\\").Replace("""", "\""") & """") With {.UseShellExecute = False})
+    End Sub
+    'End of Sub&Function
+
 End Module
