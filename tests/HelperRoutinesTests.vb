@@ -46,8 +46,7 @@ Public Class HelperRoutinesTests
                 Main.txtIncAmount.Text = "12a"
                 Assert.Equal("Gehalt", Main.cmbIncCateg.Text)
                 Assert.Equal("12", Main.txtIncAmount.Text)
-                GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                    .Invoke(Main.txtIncAmount, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+                EnterAmount(Main.txtIncAmount, Main.txtIncAmount.Text)
             Next
             Main.dtpDate.Value = Today
             Main.cmbEvalPeriod.SelectedIndex = 0

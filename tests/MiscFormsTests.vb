@@ -1,6 +1,4 @@
 Imports System.Globalization
-Imports System.Linq
-Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
@@ -10,46 +8,12 @@ Imports System.Threading
 ''' </summary>
 Public Class MiscFormsTests
 
-    Private Failure As Exception
-
-    ' Answers a modal dialog of type T with Act as soon as it shows. A failure in Act is kept for
-    ' Assert.Null(Failure); a dialog that is still open 5 s later is closed, so no test hangs.
-    Private Sub Answer(Of T As Form)(ByVal Act As Action(Of T))
-        WhenShown(Of T)(
-            Sub(Dialog)
-                Try
-                    Act(Dialog)
-                Catch ex As Exception
-                    Failure = If(Failure, ex)
-                End Try
-                Dim Watch As New System.Windows.Forms.Timer With {.Interval = 5000}
-                AddHandler Watch.Tick, Sub()
-                                           Watch.Stop()
-                                           If Dialog.Visible Then
-                                               Failure = If(Failure, New Exception(GetType(T).Name & " stayed open."))
-                                               Dialog.Close()
-                                           End If
-                                       End Sub
-                Watch.Start()
-            End Sub)
-    End Sub
-
-    ' The main window's Options button (tab "Tools"), with Act answering the options dialog.
-    Private Sub InOptions(ByVal Main As frmHaupt, ByVal Act As Action(Of frmOptions))
-        Answer(Of frmOptions)(Act)
-        Main.tabMenu.SelectedTab = Main.tabTools
-        Main.btnOptions.PerformClick()
-        Assert.Null(Failure)
-    End Sub
-
     ' Enters an income of Amount for today in category Gehalt, with "carry over income" switched on,
     ' so it is also entered in the carry-over list (monthly) and the grid gets the carry-over menu.
     Private Shared Sub EnterCarriedOverIncome(ByVal Main As frmHaupt, ByVal Amount As String)
         MainOptions.CarryOverInc = True
         Main.cmbIncCateg.Text = "Gehalt"
-        Main.txtIncAmount.Text = Amount
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(Main.txtIncAmount, {New KeyPressEventArgs(ChrW(13))})
+        EnterAmount(Main.txtIncAmount, Amount)
     End Sub
 
     Private Shared Sub Press(ByVal ParamArray Buttons() As Button)
@@ -73,16 +37,16 @@ Public Class MiscFormsTests
                     Opt.txtCateg.Text = "Gehalt"
                     Opt.btnCategAdd.PerformClick()                ' added and selected
                     Dim Idx As Integer = Opt.lstCateg.SelectedIndex
-                    Answer(Of frmMiscChangeName)(Sub(Dialog)
-                                                     Dialog.txtName.Text = "Lohn"
-                                                     Dialog.btnCancel.PerformClick()
-                                                 End Sub)
+                    WhenShown(Of frmMiscChangeName)(Sub(Dialog)
+                                                        Dialog.txtName.Text = "Lohn"
+                                                        Dialog.btnCancel.PerformClick()
+                                                    End Sub)
                     Opt.btnCategChange.PerformClick()
                     AfterCancel = CStr(Opt.lstCateg.Items(Idx))
-                    Answer(Of frmMiscChangeName)(Sub(Dialog)
-                                                     Dialog.txtName.Text = "Lohn"
-                                                     Dialog.btnOK.PerformClick()
-                                                 End Sub)
+                    WhenShown(Of frmMiscChangeName)(Sub(Dialog)
+                                                        Dialog.txtName.Text = "Lohn"
+                                                        Dialog.btnOK.PerformClick()
+                                                    End Sub)
                     Opt.btnCategChange.PerformClick()
                     AfterOK = CStr(Opt.lstCateg.Items(Idx))
                     AnswerMessageBox(DialogResult.Yes)            ' "Save the changes?"
@@ -111,17 +75,17 @@ Public Class MiscFormsTests
                     Opt.txtCurrFact.Text = "2"
                     Opt.btnCurrAdd.PerformClick()
                     Opt.lstCurr.SelectedIndex = 1
-                    Answer(Of frmMiscChangeValue)(Sub(Dialog)
-                                                      Title = Dialog.Text
-                                                      Dialog.txtValue.Text = "3"
-                                                      Dialog.btnCancel.PerformClick()
-                                                  End Sub)
+                    WhenShown(Of frmMiscChangeValue)(Sub(Dialog)
+                                                         Title = Dialog.Text
+                                                         Dialog.txtValue.Text = "3"
+                                                         Dialog.btnCancel.PerformClick()
+                                                     End Sub)
                     Opt.btnCurrChange.PerformClick()
-                    Answer(Of frmMiscChangeValue)(Sub(Dialog)
-                                                      ShownAfterCancel = Dialog.txtValue.Text
-                                                      Dialog.txtValue.Text = "3"
-                                                      Dialog.btnOK.PerformClick()
-                                                  End Sub)
+                    WhenShown(Of frmMiscChangeValue)(Sub(Dialog)
+                                                         ShownAfterCancel = Dialog.txtValue.Text
+                                                         Dialog.txtValue.Text = "3"
+                                                         Dialog.btnOK.PerformClick()
+                                                     End Sub)
                     Opt.btnCurrChange.PerformClick()
                     AnswerMessageBox(DialogResult.Yes)
                     Opt.btnOK.PerformClick()
@@ -145,14 +109,14 @@ Public Class MiscFormsTests
             Dim Shown As String = "", ListShows As String = ""
             InOptions(Main,
                 Sub(Opt)
-                    Answer(Of frmCarryOverIncExpFix)(
+                    WhenShown(Of frmCarryOverIncExpFix)(
                         Sub(List)
-                            Answer(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
-                                                                       Shown = Dialog.lblNameValue.Text & " " & Dialog.nudCount.Value & " " & Dialog.cmbUnit.SelectedIndex
-                                                                       Dialog.nudCount.Value = 2
-                                                                       Dialog.cmbUnit.SelectedIndex = 1    ' weeks
-                                                                       Dialog.btnOK.PerformClick()
-                                                                   End Sub)
+                            WhenShown(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
+                                                                          Shown = Dialog.lblNameValue.Text & " " & Dialog.nudCount.Value & " " & Dialog.cmbUnit.SelectedIndex
+                                                                          Dialog.nudCount.Value = 2
+                                                                          Dialog.cmbUnit.SelectedIndex = 1    ' weeks
+                                                                          Dialog.btnOK.PerformClick()
+                                                                      End Sub)
                             List.dgvIncome.Rows(0).Selected = True
                             List.btnIncChange.PerformClick()
                             ListShows = CStr(List.dgvIncome.Rows(0).Cells(5).Value)
@@ -181,27 +145,27 @@ Public Class MiscFormsTests
             Assert.Same(Main.cmnContextIncExpFix, Main.dgvIncome.ContextMenuStrip)
             Main.cmnQuarterly.PerformClick()
             Dim Shown As String = ""
-            Answer(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
-                                                       Shown = Dialog.nudCount.Value & " " & Dialog.cmbUnit.SelectedIndex
-                                                       Dialog.nudCount.Value = 2
-                                                       Dialog.cmbUnit.SelectedIndex = 1
-                                                       Dialog.btnOK.PerformClick()
-                                                   End Sub)
+            WhenShown(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
+                                                          Shown = Dialog.nudCount.Value & " " & Dialog.cmbUnit.SelectedIndex
+                                                          Dialog.nudCount.Value = 2
+                                                          Dialog.cmbUnit.SelectedIndex = 1
+                                                          Dialog.btnOK.PerformClick()
+                                                      End Sub)
             Main.cmnUserDefined.PerformClick()
-            Assert.Null(Failure)
+            ThrowAnswerFault()
             Assert.Equal("3 2", Shown)                             ' 3 months
             Assert.Equal("2_w", TableCarryOverIncome.Rows(0)(5))
 
             ' An entry that is not carried over is added with the interval chosen in the dialog.
             Main.cmnRemove.PerformClick()
             Assert.Equal(0, TableCarryOverIncome.Rows.Count)
-            Answer(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
-                                                       Dialog.nudCount.Value = 10
-                                                       Dialog.cmbUnit.SelectedIndex = 0    ' days
-                                                       Dialog.btnOK.PerformClick()
-                                                   End Sub)
+            WhenShown(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
+                                                          Dialog.nudCount.Value = 10
+                                                          Dialog.cmbUnit.SelectedIndex = 0    ' days
+                                                          Dialog.btnOK.PerformClick()
+                                                      End Sub)
             Main.cmnUserDefined.PerformClick()
-            Assert.Null(Failure)
+            ThrowAnswerFault()
             Assert.Equal(1, TableCarryOverIncome.Rows.Count)
             Assert.Equal("10_d", TableCarryOverIncome.Rows(0)(5))
         Finally
@@ -230,13 +194,13 @@ Public Class MiscFormsTests
         Dim Main As frmHaupt = StartMain()
         Try
             Dim Shown As String = ""
-            Answer(Of frmInfo)(Sub(About)
-                                   Shown = About.lblProgram.Text
-                                   About.btnClose.PerformClick()
-                               End Sub)
+            WhenShown(Of frmInfo)(Sub(About)
+                                      Shown = About.lblProgram.Text
+                                      About.btnClose.PerformClick()
+                                  End Sub)
             Main.tabMenu.SelectedTab = Main.tabInfo
             Main.btnAbout.PerformClick()
-            Assert.Null(Failure)
+            ThrowAnswerFault()
             Assert.Equal(MsgTitle, Shown)
         Finally
             CloseMain()

@@ -9,16 +9,14 @@ Public Class OptionsTests
         NewHome()
         Dim Main As frmHaupt = StartMain()
         Try
-            WhenShown(Of frmOptions)(Sub(Options)
-                                         Options.chkGenColWidth.Checked = SaveColWidth
-                                         Options.chkGenDefValues.Checked = False
-                                         Options.chkGenAutoInc.Checked = False
-                                         Options.chkGenAutoExpFix.Checked = False
-                                         AnswerMessageBox(DialogResult.Yes)
-                                         Options.btnOK.PerformClick()
-                                     End Sub)
-            Main.tabMenu.SelectedTab = Main.tabTools
-            Main.btnOptions.PerformClick()
+            InOptions(Main, Sub(Options)
+                                Options.chkGenColWidth.Checked = SaveColWidth
+                                Options.chkGenDefValues.Checked = False
+                                Options.chkGenAutoInc.Checked = False
+                                Options.chkGenAutoExpFix.Checked = False
+                                AnswerMessageBox(DialogResult.Yes)
+                                Options.btnOK.PerformClick()
+                            End Sub)
             Main.dgvIncome.Columns(0).Width = 150
         Finally
             CloseMain()
@@ -47,23 +45,21 @@ Public Class OptionsTests
         Try
             CategInc = {New Categ With {.Name = "Haus", .SubCateg = {"Miete", "Strom", "break"}, .DefVal = {0, 0, 0}},
                         New Categ With {.Name = "Gehalt", .SubCateg = {"Miete", "break"}, .DefVal = {0, 0}}}
-            WhenShown(Of frmOptions)(Sub(Options)
-                                         Options.rdbInc.Checked = True
-                                         Options.lstCateg.SelectedIndex = 1
-                                         Options.lstSubCateg.SelectedIndex = 0
-                                         Options.lstCateg.SelectedIndex = -1
-                                         Options.btnCategUp.PerformClick()
-                                         Options.btnCategDown.PerformClick()
-                                         WhenShown(Of frmMiscChangeName)(Sub(ChangeName)
-                                                                             ChangeName.txtName.Text = "Prämie"
-                                                                             ChangeName.btnOK.PerformClick()
-                                                                         End Sub)
-                                         Options.btnCategChange.PerformClick()
-                                         AnswerMessageBox(DialogResult.Yes)
-                                         Options.btnOK.PerformClick()
-                                     End Sub)
-            Main.tabMenu.SelectedTab = Main.tabTools
-            Main.btnOptions.PerformClick()
+            InOptions(Main, Sub(Options)
+                                Options.rdbInc.Checked = True
+                                Options.lstCateg.SelectedIndex = 1
+                                Options.lstSubCateg.SelectedIndex = 0
+                                Options.lstCateg.SelectedIndex = -1
+                                Options.btnCategUp.PerformClick()
+                                Options.btnCategDown.PerformClick()
+                                WhenShown(Of frmMiscChangeName)(Sub(ChangeName)
+                                                                    ChangeName.txtName.Text = "Prämie"
+                                                                    ChangeName.btnOK.PerformClick()
+                                                                End Sub)
+                                Options.btnCategChange.PerformClick()
+                                AnswerMessageBox(DialogResult.Yes)
+                                Options.btnOK.PerformClick()
+                            End Sub)
             Assert.Equal({"Prämie", "break"}, CategInc(1).SubCateg)
             Assert.Equal({"Miete", "Strom", "break"}, CategInc(0).SubCateg)
         Finally

@@ -1,11 +1,5 @@
 Public Class RewardPointsTests
 
-    Private Shared Sub EnterBalance(ByVal Main As frmHaupt, ByVal Balance As Single)
-        Main.txtRewardPointsValue.Text = CStr(Balance)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(Main.txtRewardPointsValue, {New KeyPressEventArgs(ChrW(Keys.Enter))})
-    End Sub
-
     ' A balance with decimals is written with Enter, found again when its row is selected, and
     ' saved for the next start.
     <Fact>
@@ -17,9 +11,9 @@ Public Class RewardPointsTests
         Try
             Main.tabContentTable.SelectedTab = Main.tabReward
             Main.dgvRewardPoints.Rows(0).Selected = True
-            EnterBalance(Main, 12.3F)
+            EnterAmount(Main.txtRewardPointsValue, CStr(12.3F))
             Assert.Equal(12.3F, TableRewPoints.Rows(0).Item(2))
-            EnterBalance(Main, 77.7F)
+            EnterAmount(Main.txtRewardPointsValue, CStr(77.7F))
             Assert.Equal(77.7F, TableRewPoints.Rows(0).Item(2))
             Main.dgvRewardPoints.ClearSelection()
             Main.dgvRewardPoints.Rows(0).Selected = True
