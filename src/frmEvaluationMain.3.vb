@@ -5,7 +5,7 @@ Partial Public Class frmEvaluationMain
     ' ----------------------------------------------------
 
 
-    Private Sub dgvLegend_DoubleClick(sender As Object, e As MouseEventArgs) Handles dgvLegend.MouseDoubleClick
+    Private Sub dgvLegend_DoubleClick(sender As Object, e As MouseEventArgs) Handles dgvLegend.DoubleClick
         Dim i As Integer = 0
         Dim NewFormEvaluationSubCateg As New frmEvaluationSubCateg
         Dim ClickedItem As Integer = -1

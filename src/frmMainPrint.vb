@@ -2449,6 +2449,7 @@ Public Class frmMainPrint
 
             ' All three sums are 0, so only the empty frame is drawn. Any further step would
             ' divide by a RoundUpMax of 0.
+            Fertig = True
             Exit Sub
 
         End If
@@ -3222,14 +3223,14 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(PieBrush, _
-                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
                         ' Legend rows step down by 8% of the frame height and stop while two steps
                         ' still fit above the bottom. The remaining entries get one "...and more"
                         ' line, but slices are still drawn for every entry.
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
@@ -3467,11 +3468,11 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(PieBrush, _
-                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
@@ -3701,11 +3702,11 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(PieBrush, _
-                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05)), Diagramm_Spacing_Y, _
+                                            CSng(Rect.Left + Rect.Width * 0.07 + Rect.Height * 0.65 + Rect.Width * 0.05), Diagramm_Spacing_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
@@ -4103,9 +4104,9 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(ColumnBrush, _
-                                            CSng(CSng(Rect.Left + _
+                                            CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
@@ -4113,9 +4114,9 @@ Public Class frmMainPrint
                         ' of the height until two steps are left, then one "...and more" line
                         ' follows.
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(CSng(Rect.Left + _
+                                            CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
@@ -4347,16 +4348,16 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(ColumnBrush, _
-                                            CSng(CSng(Rect.Left + _
+                                            CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(CSng(Rect.Left + _
+                                            CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
@@ -4583,16 +4584,16 @@ Public Class frmMainPrint
 
                         'mit Rechteck
                         Graph.FillRectangle(ColumnBrush, _
-                                            CSng(CSng(Rect.Left + _
+                                            CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 
                         Graph.DrawRectangle(PenColor, _
-                                            CSng(CSng(Rect.Left + _
+                                            CSng(Rect.Left + _
                                                  Rect.Width * 0.65 + _
-                                                 Rect.Width * 0.01)), Diagramm_Legend_Y, _
+                                                 Rect.Width * 0.01), Diagramm_Legend_Y, _
                                             CSng(Rect.Width * 0.04), _
                                             CSng(Rect.Height * 0.03))
 

@@ -55,6 +55,35 @@ Public Class PrintTests
         End Try
     End Sub
 
+    ' A month whose sums are all 0 (here one imported income of 0.00) prints the overview chart
+    ' as an empty frame; the print must end by itself. Past 20 pages the test cancels it, so a
+    ' print without end fails here and does not hang.
+    <Fact>
+    Public Sub MainPrintOfEmptyMonth_Ends()
+        Dim Csv As String = NewHome() & "zero.csv"
+        Dim Main As frmHaupt = StartMain()
+        Dim Before As String() = PdfFiles()
+        Dim Pages As Integer = 0
+        Try
+            File.WriteAllText(Csv, "Kategorie;Unterkategorie;Datum;Betrag;Währung" & vbLf & "Gehalt;;" & Today.ToString() & ";0;EUR" & vbLf)
+            Read_CSV_DEF(TableIncome, Csv)
+            WhenShown(Of frmMainPrint)(Sub(Print)
+                                           AddHandler Print.prdMainPrint.PrintPage, Sub(Sender, e)
+                                                                                        Pages += 1
+                                                                                        If Pages > 20 Then e.Cancel = True
+                                                                                    End Sub
+                                           Print.prdMainPrint.Print()
+                                           Print.Close()
+                                       End Sub)
+            Main.tabMenu.SelectedTab = Main.tabHome
+            Main.btnPrint.PerformClick()
+            Assert.InRange(Pages, 1, 20)
+            AssertPrinted(Before, "Gehalt")
+        Finally
+            CloseMain()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub EvaluationPrint_PrintsAPage()
         NewHome()

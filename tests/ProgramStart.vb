@@ -140,7 +140,7 @@ Public Module ProgramStart
     ' Selects row Index of an evaluation legend and double-clicks it X pixels from the grid's left edge.
     Public Sub DoubleClickLegend(ByVal Grid As DataGridView, ByVal Index As Integer, ByVal X As Integer)
         Grid.CurrentCell = Grid(1, Index)
-        GetType(Control).GetMethod("OnMouseDoubleClick", Protect).Invoke(Grid, {New MouseEventArgs(MouseButtons.Left, 2, X, 5, 0)})
+        GetType(Control).GetMethod("OnDoubleClick", Protect).Invoke(Grid, {New MouseEventArgs(MouseButtons.Left, 2, X, 5, 0)})
     End Sub
 
 End Module
