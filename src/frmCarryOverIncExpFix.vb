@@ -305,7 +305,8 @@ Public Class frmCarryOverIncExpFix
                                 Table.Rows(Index2)(1) = CStr(GridView.Rows(Index).Cells(1).Value) And
                                 Table.Rows(Index2)(2) = CDate(GridView.Rows(Index).Cells(2).Value) And
                                 Table.Rows(Index2)(3) = CSng(GridView.Rows(Index).Cells(3).Value) And
-                                Table.Rows(Index2)(4) = CStr(GridView.Rows(Index).Cells(4).Value) Then
+                                Table.Rows(Index2)(4) = CStr(GridView.Rows(Index).Cells(4).Value) And
+                                TranslateIntervalCarryOver(Table.Rows(Index2)(5)) = CStr(GridView.Rows(Index).Cells(5).Value) Then
 
                                 SelectedIndex = Index2
 
@@ -364,6 +365,8 @@ Public Class frmCarryOverIncExpFix
             End If
 
         End If
+
+        ChangeItem.Dispose()
 
     End Sub
 
