@@ -29,6 +29,7 @@ Partial Public Class frmEvaluationMain
         For IterationColumn = 0 To UBound(SumExpName)
           Maximum = Math.Max(Maximum, SumExpAmount(IterationColumn))
         Next IterationColumn
+        If Maximum = 0 Then Maximum = 1
 
         ' Calcular anchura del gráfico en columnas
         BarWidth = PrintFrame_Chart.Width * 0.9 / (1.5 * (UBound(SumExpName) + 1) + 0.5)
@@ -79,6 +80,9 @@ Partial Public Class frmEvaluationMain
                          CSng(PrintFrame_Chart.Left + PrintFrame_Chart.Width * 0.95), CSng(PrintFrame_Chart.Top + PrintFrame_Chart.Height * 0.9))
       End If
     End If
+    ShadowBrush.Dispose()
+    BrushItem.Dispose()
+    PenBlack.Dispose()
   End Sub
 
   ' La función Print_DevelopmentChart imprime un diagrama de evolución (evolución de ingresos/gastos durante un periodo de tiempo
@@ -87,7 +91,7 @@ Partial Public Class frmEvaluationMain
                                      ByVal SumExpAmount() As Single, ByVal SumExpShow() As Boolean)
 
     Dim PenBlack As New Pen(Color.Black)
-    Dim PenLightGray As New Pen(Color.Black)
+    Dim PenLightGray As New Pen(Color.LightGray)
     Dim OutliningLine As New Pen(GraphicOptions.DevelopmentColors(0))
     Dim BrushItem As New SolidBrush(GraphicOptions.DevelopmentColors(0))
 
@@ -100,6 +104,7 @@ Partial Public Class frmEvaluationMain
     Dim xDevelopmentOrigin As Single = 0
     Dim yDevelopmentOrigin As Single = 0
     Dim yPreviousPoint As Single
+    Dim xPreviousPoint As Single
     Dim DistanceLineX As Single = 0
     Dim ColorIndex As Integer = 0
 
@@ -269,11 +274,12 @@ Partial Public Class frmEvaluationMain
 
               ' Sólo debe dibujarse la línea cuando se haya definido el punto anterior
               If yPreviousPoint > -1 Then
-                Graphic.DrawLine(OutliningLine, xDevelopmentOrigin - DistanceLineX, yPreviousPoint, xDevelopmentOrigin, yDevelopmentOrigin)
+                Graphic.DrawLine(OutliningLine, xPreviousPoint, yPreviousPoint, xDevelopmentOrigin, yDevelopmentOrigin)
               End If
 
               ' Skipped values still advance x below, so later points stay in their own slot.
               yPreviousPoint = yDevelopmentOrigin
+              xPreviousPoint = xDevelopmentOrigin
             End If
 
             ' Próxima línea vertical
@@ -283,6 +289,10 @@ Partial Public Class frmEvaluationMain
 
       Next MonthDay
     End If
+    BrushItem.Dispose()
+    OutliningLine.Dispose()
+    PenLightGray.Dispose()
+    PenBlack.Dispose()
   End Sub
 
   ''' <remarks> Called when the graphic needs to be drawn </remarks>
