@@ -451,9 +451,12 @@ Partial Public Class frmEvaluationMain
 
         Else
 
+            FontNormal.Dispose()
             Exit Sub
 
         End If
+
+        FontNormal.Dispose()
 
     End Sub
 
@@ -524,6 +527,7 @@ Partial Public Class frmEvaluationMain
         End Select
 
         ' A value of -1 in any of the three sums draws nothing.
+        Try
         If GrafSummeEin = -1 Or GrafSummeAusFix = -1 Or GrafSummeAusVar = -1 Then
 
         ElseIf GrafSummeEin = 0 And GrafSummeAusFix = 0 And GrafSummeAusVar = 0 Then
@@ -693,17 +697,22 @@ Partial Public Class frmEvaluationMain
 
             End If
 
+        End If
+
+        Finally
+
             ' The Graphics object passed in by the caller is disposed here, so the caller must not
             ' draw on it after this call.
             Grafik.Dispose()
             Stift.Dispose()
             Diagramm_Font.Dispose()
+            Diagramm_Shadow.Dispose()
             Diagramm_Einnahme.Dispose()
             Diagramm_AusgabeFix.Dispose()
             Diagramm_AusgabeVar.Dispose()
             Diagramm_AusgabeRest.Dispose()
 
-        End If
+        End Try
 
     End Sub
 
