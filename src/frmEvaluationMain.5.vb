@@ -223,6 +223,9 @@ Partial Public Class frmEvaluationMain
 
 		End If 'EXPVAR
 
+		' With all values 0 or -1 every drawn height is 0, so a scale of 1 keeps the divisions defined.
+		If MaxValue = 0 Then MaxValue = 1
+
 		' Each month takes three column widths (income, expenses, gap) across 140 units; 12 months
 		' give 140 / 12 / 3 = 3.89.
 		Col_Height_0 = 140 / NumMonths / 3
@@ -404,6 +407,13 @@ Partial Public Class frmEvaluationMain
 			Col_Height_Mem = Col_Height_Mem + 3 * Col_Height_0
 		Next n
 
+		SolidBrushInc.Dispose()
+		SolidBrushExpFix.Dispose()
+		SolidBrushExpVar.Dispose()
+		SolidBrushLightGray.Dispose()
+		SolidBrushBlack.Dispose()
+		GraphicPen.Dispose()
+
 	End Sub
 
 	''' <summary>
@@ -439,6 +449,7 @@ Partial Public Class frmEvaluationMain
 						SumExpAmountTotal = SumExpAmountTotal + SumExpAmount(n)
 					Else
 						SumExpAmountTotal = -1
+						Exit For
 
 					End If
 
@@ -503,6 +514,10 @@ Partial Public Class frmEvaluationMain
 
 		End If
 
+		GraphicPen.Dispose()
+		SolidBrushExpStd.Dispose()
+		SolidBrushLightGray.Dispose()
+
 	End Sub
 
 	''' <summary>
@@ -535,6 +550,9 @@ Partial Public Class frmEvaluationMain
 					' ExpMax starts at 0, so -1 entries never raise it.
 					ExpMax = Math.Max(ExpMax, SumExpAmount(n))
 				Next n
+
+				' With all amounts 0 or -1 every drawn height is 0, so a scale of 1 keeps the divisions defined.
+				If ExpMax = 0 Then ExpMax = 1
 
 				' width of a column
 				FakExp = 140 / (1.5 * (UBound(SumExpName) + 1) + 0.5)
@@ -604,6 +622,12 @@ Partial Public Class frmEvaluationMain
 			End If
 
 		End If
+
+		GraphicPen.Dispose()
+		SolidBrushExpStd.Dispose()
+		SolidBrushLightGray.Dispose()
+		SolidBrushExpBga.Dispose()
+		SolidBrushExpTextStd.Dispose()
 
 	End Sub
 
