@@ -64,6 +64,7 @@ Partial Public Class frmEvaluationMain
 
         'check if input lists exist
         If IsNothing(SumExpName) = True Then
+            BrushDevelop.Dispose() : BrushBackground.Dispose() : BrushFont.Dispose() : PenAxis.Dispose() : PenGrid.Dispose() : PenDevelop.Dispose()
             Exit Sub
         End If
 
@@ -180,14 +181,16 @@ Partial Public Class frmEvaluationMain
                         fY = 90 - (TableDevelopment(i).Rows(j).Item(1) / MinorUnit_YAxis * 80)           'calculation of y-position
                         Graphic.FillEllipse(BrushDevelop, CSng(TextPos - 1), CSng(fY - 1), 2, 2)   'draw "dot"
                         If fYold > -1 Then
-                            Graphic.DrawLine(PenDevelop, TextPos - fStep_XAxis, fYold, TextPos, fY)    'draw line between new and old "dot"
+                            Graphic.DrawLine(PenDevelop, fX, fYold, TextPos, fY)    'draw line between new and old "dot"
                         End If
                         fYold = fY                                                  'memorize y-position of actual "dot" for next loop run
+                        fX = TextPos
                     End If
                     TextPos = TextPos + fStep_XAxis                                 'set new x-position
                 Next
             End If
         Next
+        BrushDevelop.Dispose() : BrushBackground.Dispose() : BrushFont.Dispose() : PenAxis.Dispose() : PenGrid.Dispose() : PenDevelop.Dispose()
     End Sub
     ''' <summary>
     ''' Later code addresses the columns only by index: 0 colour or checkbox, 1 name, 2 total, 3
@@ -264,7 +267,7 @@ Partial Public Class frmEvaluationMain
                 For i = 0 To UBound(SumExpName)
                     ' An amount of -1 or less marks an error for that category. The legend then
                     ' shows the error text instead of the total.
-                    If SumExpAmount(i) > -1 Then
+                    If SumExpAmount(i) > -1 And Sum_Categ > -1 Then
                         Sum_Categ = Sum_Categ + SumExpAmount(i)
                     Else
                         Sum_Categ = -1      'reset variable for error message
