@@ -249,6 +249,7 @@ Partial Public Class frmEvaluationMain
 
         PosX = PrintFrame_Overview.Left + 0.85 * PrintFrame_Overview.Width
         Graphic.DrawString(MainOptions.DefCurr.Name, PrintFontNormal_Bold, Brushes.Black, PosX, PosY)
+        PenRahmen.Dispose()
     End Sub
 
     '##########################################   PrintLegend - PrintLegend   ##########################################
@@ -365,6 +366,8 @@ Partial Public Class frmEvaluationMain
                 Next
             End If
         End If
+        PenRahmen.Dispose()
+        solidbuildup.Dispose()
     End Sub
 
 End Class
