@@ -43,6 +43,7 @@ Partial Public Class frmEvaluationMain
         Dim DrawBrush_2 As New SolidBrush(GraphicOptions.UebersSaeulenFarbe_2)
         Dim DrawBrush_3 As New SolidBrush(GraphicOptions.UebersSaeulenFarbe_3)
         Dim DrawBrush_4 As New SolidBrush(GraphicOptions.UebersSaeulenFarbe_4)
+        Try
 
 
         ' Indices 0 to 2 label the first three bars. Index 3 labels the fourth bar in the layout
@@ -474,6 +475,14 @@ Partial Public Class frmEvaluationMain
         End If
 
 
+        Finally
+            DrawPen.Dispose()
+            DrawBrushShadow.Dispose()
+            DrawBrush_1.Dispose()
+            DrawBrush_2.Dispose()
+            DrawBrush_3.Dispose()
+            DrawBrush_4.Dispose()
+        End Try
     End Sub
 
 
