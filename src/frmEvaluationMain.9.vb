@@ -142,6 +142,7 @@ Partial Public Class frmEvaluationMain
       End If
 
 
+      If TabBarHeight = 0 Then TabBarHeight = 1
       'Breite eines Balken ermitteln (auf 90% der Range verteilt auf die 3 Spalten)
       BarWidth = PrintFrame_Chart.Width * 0.9 / TabRange / 3
 
@@ -277,6 +278,11 @@ Partial Public Class frmEvaluationMain
          MonCount += 1
          BarPosX += BarWidth * 3
       Next i
+      PenFrame.Dispose()
+      BrushIN.Dispose()
+      BrushEXF.Dispose()
+      BrushEXV.Dispose()
+      BrushShadow.Dispose()
    End Sub
 #End Region
 
@@ -312,6 +318,7 @@ Partial Public Class frmEvaluationMain
                   NormSum += SumExpAmount(i)
                Else
                   NormSum = -1
+                  Exit For
                End If
             Next i
 
@@ -350,6 +357,9 @@ Partial Public Class frmEvaluationMain
             End If
          End If
       End If
+      PenFrame.Dispose()
+      BrushPieFill.Dispose()
+      BrushPieShadow.Dispose()
    End Sub
 #End Region
 
