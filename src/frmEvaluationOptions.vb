@@ -166,6 +166,7 @@ Public Class frmEvaluationOptions
         Dim StFarbenMon As New frmEvaluationOptionsColors
         StFarbenMon.EvalName = "Distribution"
         StFarbenMon.ShowDialog()
+        StFarbenMon.Dispose()
     End Sub
     ''' <summary>
     ''' Same pattern as cmdUebersHintergrund_Click, for the trend background.
@@ -183,6 +184,7 @@ Public Class frmEvaluationOptions
         ' Same dialog as cmdAusgFarbenMon_Click, opened on the "Development" colour set.
         StFarbenMon.EvalName = "Development"
         StFarbenMon.ShowDialog()
+        StFarbenMon.Dispose()
     End Sub
     Private Sub chkShowGrid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowGrid.CheckedChanged
         TempGraphicOptions.Gitternetz = chkShowGrid.Checked
