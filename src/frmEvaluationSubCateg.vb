@@ -112,6 +112,7 @@ Public Class frmEvaluationSubCateg
         Dim frmEvalOptions As frmEvaluationOptions = New frmEvaluationOptions()
         frmEvalOptions.tabGrafikOpt.SelectedTab = frmEvalOptions.tabGrafikOpt.TabPages("tabAusgaben")
         frmEvalOptions.ShowDialog()
+        frmEvalOptions.Dispose()
         FormEvaluation.Show_LegendExp(Sum_NameCateg, Sum_AmountCateg, Sum_CategShow, Me.dgvLegendSubCateg, True)
         Draw_Chart()
     End Sub
@@ -273,6 +274,8 @@ Public Class frmEvaluationSubCateg
         Else
             FormEvaluation.Draw_ColumnChart(Graphic, Sum_NameCateg, Sum_AmountCateg, Font, GraphicOptions.AusgSchatten)
         End If
+        Graphic.Dispose()
+        Font.Dispose()
 
         '# Draw --------------------------------------------------------------------------------------------------------
         '# Generation: 5.0.0
@@ -389,6 +392,7 @@ Public Class frmEvaluationSubCateg
                         fTotal = fTotal + SumExpAmount(iIndex)
                     Else
                         fTotal = -1
+                        Exit For
                     End If
                 Next
                 If fTotal > -1 Then
@@ -488,7 +492,7 @@ Public Class frmEvaluationSubCateg
                     fVal_y = PrintFrame_Chart.Top + (PrintFrame_Chart.Height * 0.9) - (SumExpAmount(iIndex) / fMaxTotal * PrintFrame_Chart.Height * 0.8)
                     ' Amounts of -1 or less draw no bar but still use a slot and a colour, so bar
                     ' positions and colours stay in line with the legend entries.
-                    If SumExpAmount(iIndex) > -1 Then
+                    If SumExpAmount(iIndex) > -1 And fMaxTotal > 0 Then
                         If Shadow = True Then
                             ' The shadow is shifted right and down by fSizeMod and shortened by
                             ' the same amount, so its bottom edge lands on the baseline.
