@@ -369,9 +369,9 @@ Partial Public Class frmHaupt
                 If TableRewPoints.Rows(VarTableIndex).Item(4) <> "" Then
                     lblRewardRem.Text = lblRewardRem.Text & "  (" & TableRewPoints.Rows(VarTableIndex).Item(4) & ")"
                 End If
+                ' The balance goes into the edit box so that Enter there rewrites this record.
+                txtRewardPointsValue.Text = TableRewPoints.Rows(VarTableIndex).Item(2)
             End If
-            ' The balance goes into the edit box so that Enter there rewrites this record.
-            txtRewardPointsValue.Text = TableRewPoints.Rows(VarTableIndex).Item(2)
 
         Else
             ' With no selection or no reward table, the remark and the edit box are cleared.
@@ -420,7 +420,7 @@ Partial Public Class frmHaupt
                 ' decimal separator that Format writes.
                 lblValOvervExp.Text = Format(CSng(CSng(lblExpFixSumVal.Text) + CSng(lblExpVarSumVal.Text)), "0.00")
             Else
-                lblValOvervExp.Text = ""
+                lblValOvervExp.Text = "0.00"
             End If
         Else
             Select Case MainOptions.Language
