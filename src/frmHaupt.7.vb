@@ -14,6 +14,15 @@ Partial Public Class frmHaupt
 
         ' Upper bound 15 gives 16 tool tips, indexes 0 to 15, and it must cover the highest index
         ' used in every language branch below. Each call replaces the array with new instances.
+        If Not IsNothing(ttpButtons) Then
+            For i = 0 To UBound(ttpButtons)
+                If Not IsNothing(ttpButtons(i)) Then
+                    ttpButtons(i).RemoveAll()
+                    ttpButtons(i).Dispose()
+                End If
+            Next
+        End If
+
         ReDim ttpButtons(15)
 
         ' One balloon tool tip per index, all created before any text is set.
@@ -327,6 +336,9 @@ Partial Public Class frmHaupt
                 lblOvervInc.Text = "Summe Einnahmen:"
                 lblOvervExp.Text = "Summe Ausgaben:"
                 lblOvervProfit.Text = "Überschuss / Fehlbetrag:"
+
+                rdbFixExp.Text = "fix"
+                rdbVarExp.Text = "variabel"
 
                 ' tabOverview
                 tabInc.Text = "Einnahmen"
