@@ -566,6 +566,8 @@ Partial Public Class frmHaupt
 
         End If
 
+        ChangeCarryOver.Dispose()
+
     End Sub
 
     ''' <summary>
