@@ -110,7 +110,7 @@ Public Class frmImport
                 End If
                 ' Dir without arguments continues the search begun above and returns an empty
                 ' string when no further matches remain.
-                Do
+                Do While Not Tmp = ""
                     Tmp = Dir()
                     If Tmp = "" Then
                         Exit Do
