@@ -695,6 +695,8 @@ Partial Public Class frmOptions
                 Me.tabRewardPoints.Text = "Punktekonten"
                 Me.chkKeepRewardPoints.Text = "Punktekonten anzeigen..."
                 Me.grpRewardPoints.Text = "Punktekonto hinzufügen"
+                Me.lblRewName.Text = "Name"
+                Me.lblRewLink.Text = "www-link"
                 Me.lblRewNotes.Text = "Bemerkungen"
                 Me.btnRewAdd.Text = "Hinzufügen"
                 Me.btnRewChange.Text = "Ӓndern"
