@@ -218,7 +218,7 @@ Partial Public Class frmOptions
 
         'Currencies change?
         If Not IsNothing(TempCurrencies) And Not IsNothing(Currencies) Then
-            ' When either currency list is Nothing, this block reports nothing and the checks go
+            ' When both currency lists are Nothing, this block reports nothing and the checks go
             ' on.
             If UBound(TempCurrencies) = UBound(Currencies) Then
 
@@ -236,6 +236,14 @@ Partial Public Class frmOptions
                 ChangeTrue = True
                 GoTo ende
 
+            End If
+        Else
+            If IsNothing(TempCurrencies) And IsNothing(Currencies) Then
+                ChangeTrue = False
+
+            Else
+                ChangeTrue = True
+                GoTo ende
             End If
         End If
 
