@@ -624,7 +624,7 @@ Public Class frmShoppingList
             For j = 0 To UBound(mdlDataInOut.ShoppingListOrder)
                 ' Den zu ersetzenden Wert einfach weglassen (=löschen)...
                 If IdxErsetzen <> j Then
-                    If j = 0 Then
+                    If j = 0 Or (j = 1 And IdxErsetzen = 0) Then
                         ReDim LstToMove(0)
                     Else
                         ReDim Preserve LstToMove(UBound(LstToMove) + 1)
@@ -784,6 +784,15 @@ Public Class frmShoppingList
         pageX = Me.prtDocEinkListe.DefaultPageSettings.PaperSize.Width
         pageY = Me.prtDocEinkListe.DefaultPageSettings.PaperSize.Height
 
+        ' Bei Querdruck werden die Werte für Breite und Höhe miteinander getauscht
+        If Me.prtDocEinkListe.DefaultPageSettings.Landscape Then
+            ' The swap comes before recTitle and recGrid are set, so they and the title centring
+            ' below all use the swapped size.
+            aSng = pageX
+            pageX = pageY
+            pageY = CInt(aSng)
+        End If
+
         ' Hole die Dimensionen der Seitenränder
         marginLeft = Me.prtDocEinkListe.DefaultPageSettings.Margins.Left
         marginRight = Me.prtDocEinkListe.DefaultPageSettings.Margins.Right
@@ -804,15 +813,6 @@ Public Class frmShoppingList
         recGrid.Y = CInt(recTitle.Bottom + pageY * 0.01) ' Ausgabebeginn = unteres Ende des Titel-Rechtecks + 1%
         recGrid.Width = recTitle.Width ' Ausgabebreite = Breite des Papiers - Breite des linken und rechten Randes
         recGrid.Height = CInt(pageY - marginBottom - recTitle.Bottom - pageY * 0.01) ' Ausgabehöhe = Höhe des Papiers - Titel und unterer Rand
-
-        ' Bei Querdruck werden die Werte für Breite und Höhe miteinander getauscht
-        If Me.prtDocEinkListe.DefaultPageSettings.Landscape Then
-            ' The swap comes after recTitle and recGrid are set, so only the title centring below
-            ' uses the swapped size.
-            aSng = pageX
-            pageX = pageY
-            pageY = CInt(aSng)
-        End If
 
         ' Das Titelrechteck grau füllen und schwarz umranden
         e.Graphics.FillRectangle(BrushGrau, recTitle)
@@ -879,6 +879,13 @@ Public Class frmShoppingList
             ' Zum nächsten Eintrag springen
             j = j + 1
         Loop
+
+        fntData.Dispose()
+        fntTabKopf.Dispose()
+        BrushSchwarz.Dispose()
+        BrushGrau.Dispose()
+        BrushWeiss.Dispose()
+        pnSchwarz.Dispose()
 
         '######## ende der Druckerroutine ########'
     End Sub
