@@ -108,7 +108,7 @@ Module mdlCalculation
             ' GetWeekOfYear = Berechnung nach ISO 8601, unabhängig vom Bundesland. Nach ISO 8601 beginnt die Woche mit einem Montag
             ' Die erste Woche des Jahres ist die Woche, die mindesten 4 Tage im neuen Jahr hat (also KW1 = 4.Tag des neuen Jahres)
             ' Sonntag als 31.Dez ist kalendarisch 52. Woche alles andere ist nach ISO 8601 die 01.KW
-            NumWeeks = CInt(myDateTime.GetWeekOfYear(EndDate, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday) - myDateTime.GetWeekOfYear(StartDate, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)) + 1
+            NumWeeks = CInt(Kalenderwoche(EndDate) - Kalenderwoche(StartDate)) + 1
             ' Anzahl Tage
             NumDays = CInt(myDateTime.GetDayOfYear(EndDate) - myDateTime.GetDayOfYear(StartDate)) + 1
 
@@ -120,7 +120,7 @@ Module mdlCalculation
             NumMonth = CInt(12 - StartDate.Month + 1) + CInt((EndDate.Year - StartDate.Year - 1)) * 12 + CInt(EndDate.Month) ' Anzahl Monate
 
             Tempdate1 = New System.DateTime(StartDate.Year, 12, 31)
-            NumWeeks = CInt(myDateTime.GetWeekOfYear(Tempdate1, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday) - myDateTime.GetWeekOfYear(StartDate, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)) + 1
+            NumWeeks = CInt(myDateTime.GetWeekOfYear(Tempdate1, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday) - Kalenderwoche(StartDate)) + 1
 
             ' Adds the week count of every later year up to and including the end year. Afterwards
             ' Tempdate1 holds the last day of the end year, which the next step subtracts again
@@ -132,7 +132,7 @@ Module mdlCalculation
             Next I
             ' Tage im letzten Jahr hinzuaddieren
             NumWeeks = NumWeeks - myDateTime.GetWeekOfYear(Tempdate1, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday) _
-                                + myDateTime.GetWeekOfYear(EndDate, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
+                                + Kalenderwoche(EndDate)
 
             ' Anzahl Tage
             NumDays = (myDateTime.GetDaysInYear(StartDate.Year) - myDateTime.GetDayOfYear(StartDate) + 1)
@@ -166,6 +166,7 @@ Module mdlCalculation
         Dim sngWert As Single
         Dim strName As String
         Dim Eintrag As Boolean
+        Dim Neu As Boolean
 
 
         ' Both arrays must already hold at least one element, and a first slot with amount 0
@@ -223,13 +224,14 @@ Module mdlCalculation
                     If Eintrag = True Then
                         ' ReDim without Preserve drops the starting entry, so the new group lands
                         ' at index 0.
-                        If Summe_Betrag(0) = 0 Then ' Nur erster Eintrag -> ersetzen
+                        If Summe_Betrag(0) = 0 And Not Neu Then ' Nur erster Eintrag -> ersetzen
                             ReDim Summe_Name(0)
                             ReDim Summe_Betrag(0)
                         Else ' neue Reihe hizufügen
                             ReDim Preserve Summe_Name(UBound(Summe_Name) + 1)
                             ReDim Preserve Summe_Betrag(UBound(Summe_Betrag) + 1)
                         End If
+                        Neu = True
 
                         If sngWert = 0 Then
                             Summe_Name(UBound(Summe_Name)) = strName
@@ -262,6 +264,14 @@ Module mdlCalculation
         End If
 
     End Sub
+
+    ' Kalenderwoche eines Datums; Tage Anfang Januar, die noch zur letzten Woche des Vorjahres gehören, zählen als Woche 0
+    Private Function Kalenderwoche(ByVal Datum As System.DateTime) As Integer
+        Dim myDateTime As New System.Globalization.GregorianCalendar
+        Dim Woche As Integer = myDateTime.GetWeekOfYear(Datum, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
+        If Datum.Month = 1 AndAlso Woche > 50 Then Woche = 0
+        Return Woche
+    End Function
 
 
 End Module
