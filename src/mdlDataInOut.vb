@@ -649,8 +649,8 @@ Module mdlDataInOut
                     BinaryWriter.Write(Category(x).SubCateg(y))
                 Next
             Next
-            BinaryWriter.Close()
         End If
+        BinaryWriter.Close()
     End Sub
 #End Region
 
@@ -751,6 +751,8 @@ Module mdlDataInOut
                 StreamReader.Close()
             Catch ex As Exception
                 MsgBox(ex.Message)
+            Finally
+                StreamReader.Close()
             End Try
         Catch ex As Exception
         End Try
@@ -788,7 +790,7 @@ Module mdlDataInOut
                                 data = data & Replace(ExportTable.Rows(x)(y), vbNewLine, "<br>") & ";"
                             Next
                         End If
-                        data = data & ExportTable.Rows(x)(ExportTable.Columns.Count - 1)
+                        data = data & Replace(ExportTable.Rows(x)(ExportTable.Columns.Count - 1) & "", vbNewLine, "<br>")
 
                         StreamWriter.WriteLine(data) 'daten schreiben
 
@@ -798,6 +800,8 @@ Module mdlDataInOut
             StreamWriter.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, MsgTitle)
+        Finally
+            If Not StreamWriter Is Nothing Then StreamWriter.Close()
         End Try
     End Sub
 #End Region
