@@ -35,6 +35,7 @@ Module mdlMiscFunctions
             ' Clone copies the column layout but no rows, so the rows are copied below one cell at
             ' a time.
             Table2 = Table1.Clone
+            Table2.TableName = TableName
 
             If Table1.Rows.Count > 0 Then
 
@@ -318,7 +319,7 @@ Module mdlMiscFunctions
 
         If Not IsNothing(TableCarryOverItems) And Not IsNothing(Table) Then
 
-            If TableCarryOverItems.Rows.Count > 0 And Table.Rows.Count > 0 Then
+            If TableCarryOverItems.Rows.Count > 0 Then
 
                 For Index_Row = 0 To TableCarryOverItems.Rows.Count - 1
                     ' Column 5 holds the interval as count and unit joined by "_", e.g. "3_m" for
