@@ -4998,7 +4998,7 @@ Public Class frmMainPrint
         ' Zeichne_YSkalaDiagramm and later divides every point height.
         Dim Diagramm_Scale_Top As Single = 0
         Dim Diagramm_Coordinate_A_Y As Single, Diagramm_Coordinate_B_Y As Single
-        Dim Diagramm_Coordinate_A_X As Single
+        Dim Diagramm_Coordinate_A_X As Single, Diagramm_Coordinate_B_X As Single
         Dim Diagramm_Step_X As Single = 0
         Dim Index_Day As Integer = 0
         Dim Index_Week As Integer = 0
@@ -5290,14 +5290,14 @@ Public Class frmMainPrint
 
                             If Diagramm_Coordinate_B_Y > -1 Then
 
-                                ' The line runs from the previous slot's x and the last plotted y
-                                ' to this point.
+                                ' The line runs from the last plotted point to this point.
                                 Graphic.DrawLine(PenColor, _
-                                                 CSng(Diagramm_Coordinate_A_X - Diagramm_Step_X), CSng(Diagramm_Coordinate_B_Y), _
+                                                 CSng(Diagramm_Coordinate_B_X), CSng(Diagramm_Coordinate_B_Y), _
                                                  CSng(Diagramm_Coordinate_A_X), CSng(Diagramm_Coordinate_A_Y))
                             End If
 
                             Diagramm_Coordinate_B_Y = Diagramm_Coordinate_A_Y
+                            Diagramm_Coordinate_B_X = Diagramm_Coordinate_A_X
 
                         End If
 
