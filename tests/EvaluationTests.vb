@@ -90,6 +90,39 @@ Public Class EvaluationTests
         End Try
     End Sub
 
+    ' A category whose sum is 0 (an imported 0.00) keeps its legend row when another category
+    ' follows it in the table.
+    <Fact>
+    Public Sub ZeroSumCategory_KeepsItsLegendRow()
+        Dim Csv As String = NewHome() & "zero.csv"
+        Dim Main As frmHaupt = StartMain()
+        Try
+            File.WriteAllText(Csv, "Kategorie;Unterkategorie;Datum;Betrag;Währung" & vbLf & "Zinsen;;" & Today.ToString() & ";0;EUR" & vbLf &
+                                   "Gehalt;;" & Today.ToString() & ";2000;EUR" & vbLf)
+            Read_CSV_DEF(TableIncome, Csv)
+            Evaluate(Main, Main.btnOverview,
+                Sub(Eval)
+                    Assert.Equal(2, Eval.dgvLegend.RowCount)
+                    Assert.StartsWith("Gehalt|" & Money(2000), Row(Eval.dgvLegend, 0))
+                    Assert.StartsWith("Zinsen|" & Money(0), Row(Eval.dgvLegend, 1))
+                End Sub)
+        Finally
+            CloseMain()
+        End Try
+    End Sub
+
+    ' Weeks of the development chart, from a start that the calendar still counts as the last week
+    ' of the year before (Friday 1 January 2021 is in week 53 of 2020), within a year and across
+    ' a year end.
+    <Fact>
+    Public Sub WeekCount_StartOrEndInLastWeekOfYearBefore()
+        Dim Months, Weeks, Days As Integer
+        Determine_NumMonth_NumWeeks_NumDays(#1/1/2021#, #2/28/2021#, Months, Weeks, Days)
+        Assert.Equal(9, Weeks)
+        Determine_NumMonth_NumWeeks_NumDays(#11/25/2020#, #1/2/2021#, Months, Weeks, Days)
+        Assert.Equal(6, Weeks)
+    End Sub
+
     <Theory>
     <InlineData("Overview")>
     <InlineData("Expenses")>

@@ -136,6 +136,41 @@ Public Class MiscFormsTests
         End Try
     End Sub
 
+    ' Two carry-overs that differ only in their interval: the selected one is changed.
+    <Fact>
+    Public Sub CarryOverList_ChangeOfTheSecondOfTwins_ChangesThatOne()
+        NewHome()
+        Dim Main As frmHaupt = StartMain()
+        Try
+            EnterCarriedOverIncome(Main, "2000")
+            Dim Twin As DataRow = TableCarryOverIncome.NewRow()
+            Twin.ItemArray = TableCarryOverIncome.Rows(0).ItemArray
+            Twin(5) = "3_m"
+            TableCarryOverIncome.Rows.Add(Twin)
+            InOptions(Main,
+                Sub(Opt)
+                    WhenShown(Of frmCarryOverIncExpFix)(
+                        Sub(List)
+                            WhenShown(Of frmChangeCarryOverIncExpFix)(Sub(Dialog)
+                                                                          Dialog.cmbUnit.SelectedIndex = 1    ' weeks
+                                                                          Dialog.btnOK.PerformClick()
+                                                                      End Sub)
+                            List.dgvIncome.ClearSelection()
+                            List.dgvIncome.Rows(1).Selected = True
+                            List.btnIncChange.PerformClick()
+                            List.btnClose.PerformClick()
+                        End Sub)
+                    Opt.tabOptions.SelectedTab = Opt.tabGeneral
+                    Opt.btnGenCarryOver.PerformClick()
+                    Opt.btnCancel.PerformClick()
+                End Sub)
+
+            Assert.Equal({"1_m", "3_w"}, {TableCarryOverIncome.Rows(0)(5), TableCarryOverIncome.Rows(1)(5)})
+        Finally
+            CloseMain()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub GridMenu_UserDefined_ChangesOrAddsCarryOver()
         NewHome()
