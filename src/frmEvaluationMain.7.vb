@@ -259,7 +259,7 @@ Partial Public Class frmEvaluationMain
         Dim I As Integer
         Dim J As Integer
         Dim PenRahmen As New Drawing.Pen(Color.Black)
-        Dim solidbuildup As New SolidBrush(Colors(0))
+        Dim ColorBrush As New SolidBrush(Colors(0))
         Dim LineSpacingX1 As Single = Graphic.MeasureString("X", PrintFontNormal).Height
         Dim PosXLegendValue As String = ""
         Dim PosX As Single
@@ -316,7 +316,7 @@ Partial Public Class frmEvaluationMain
                     ' The color index wraps around, so more categories than colors reuse them in
                     ' order.
                     If J > UBound(Colors) Then J = 0
-                    solidbuildup.Color = Colors(J)
+                    ColorBrush.Color = Colors(J)
 
                     ' In Development only entries flagged in SumExpShow are listed, so there
                     ' SumExpShow must have at least as many elements as SumExpName. Other
@@ -349,7 +349,7 @@ Partial Public Class frmEvaluationMain
                         End If
 
                         ' The color box is 10% of the frame width and the name starts at 12%.
-                        Graphic.FillRectangle(solidbuildup, PosX, PosY, CSng(PrintFrame_Legend.Width * 0.1), LineSpacingX1)
+                        Graphic.FillRectangle(ColorBrush, PosX, PosY, CSng(PrintFrame_Legend.Width * 0.1), LineSpacingX1)
                         Graphic.DrawRectangle(PenRahmen, PosX, PosY, CSng(PrintFrame_Legend.Width * 0.1), LineSpacingX1)
                         Graphic.DrawString(SumExpName(I), PrintFontNormal, Brushes.Black, PosX + PrintFrame_Legend.Width * 0.12, PosY)
 
@@ -367,7 +367,7 @@ Partial Public Class frmEvaluationMain
             End If
         End If
         PenRahmen.Dispose()
-        solidbuildup.Dispose()
+        ColorBrush.Dispose()
     End Sub
 
 End Class

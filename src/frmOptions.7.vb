@@ -9,7 +9,7 @@ Partial Public Class frmOptions
     Private Function ChangeTrue() As Boolean 'check if there are changes
 
         ' This index is reused by every list loop below.
-        Dim aehh As Integer = 0
+        Dim ListIndex As Integer = 0
 
         ChangeTrue = False
 
@@ -19,17 +19,17 @@ Partial Public Class frmOptions
             ' subcategory text at the same index.
             If UBound(TempCategInc) = UBound(CategInc) Then
 
-                For aehh = 0 To UBound(TempCategInc)
+                For ListIndex = 0 To UBound(TempCategInc)
 
-                    If TempCategInc(aehh).Name = CategInc(aehh).Name Then
+                    If TempCategInc(ListIndex).Name = CategInc(ListIndex).Name Then
 
                         ' UBound on a Nothing array throws, so every category in both lists must
                         ' carry a SubCateg array.
-                        If UBound(TempCategInc(aehh).SubCateg) = UBound(CategInc(aehh).SubCateg) Then
+                        If UBound(TempCategInc(ListIndex).SubCateg) = UBound(CategInc(ListIndex).SubCateg) Then
 
-                            For ggg As Integer = 0 To UBound(TempCategInc(aehh).SubCateg)
+                            For SubIndex As Integer = 0 To UBound(TempCategInc(ListIndex).SubCateg)
 
-                                If TempCategInc(aehh).SubCateg(ggg) <> CategInc(aehh).SubCateg(ggg) Then
+                                If TempCategInc(ListIndex).SubCateg(SubIndex) <> CategInc(ListIndex).SubCateg(SubIndex) Then
                                     ChangeTrue = True
                                     GoTo ende
                                 End If
@@ -70,15 +70,15 @@ Partial Public Class frmOptions
         If Not IsNothing(TempCategExpFix) And Not IsNothing(CategExpFix) Then
             If UBound(TempCategExpFix) = UBound(CategExpFix) Then
 
-                For aehh = 0 To UBound(TempCategExpFix)
+                For ListIndex = 0 To UBound(TempCategExpFix)
 
-                    If TempCategExpFix(aehh).Name = CategExpFix(aehh).Name Then
+                    If TempCategExpFix(ListIndex).Name = CategExpFix(ListIndex).Name Then
 
-                        If UBound(TempCategExpFix(aehh).SubCateg) = UBound(CategExpFix(aehh).SubCateg) Then
+                        If UBound(TempCategExpFix(ListIndex).SubCateg) = UBound(CategExpFix(ListIndex).SubCateg) Then
 
-                            For ggg As Integer = 0 To UBound(TempCategExpFix(aehh).SubCateg)
+                            For SubIndex As Integer = 0 To UBound(TempCategExpFix(ListIndex).SubCateg)
 
-                                If TempCategExpFix(aehh).SubCateg(ggg) <> CategExpFix(aehh).SubCateg(ggg) Then
+                                If TempCategExpFix(ListIndex).SubCateg(SubIndex) <> CategExpFix(ListIndex).SubCateg(SubIndex) Then
                                     ChangeTrue = True
                                     GoTo ende
                                 End If
@@ -117,15 +117,15 @@ Partial Public Class frmOptions
         If Not IsNothing(TempCategExpVar) And Not IsNothing(CategExpVar) Then
             If UBound(TempCategExpVar) = UBound(CategExpVar) Then
 
-                For aehh = 0 To UBound(TempCategExpVar)
+                For ListIndex = 0 To UBound(TempCategExpVar)
 
-                    If TempCategExpVar(aehh).Name = CategExpVar(aehh).Name Then
+                    If TempCategExpVar(ListIndex).Name = CategExpVar(ListIndex).Name Then
 
-                        If UBound(TempCategExpVar(aehh).SubCateg) = UBound(CategExpVar(aehh).SubCateg) Then
+                        If UBound(TempCategExpVar(ListIndex).SubCateg) = UBound(CategExpVar(ListIndex).SubCateg) Then
 
-                            For ggg As Integer = 0 To UBound(TempCategExpVar(aehh).SubCateg)
+                            For SubIndex As Integer = 0 To UBound(TempCategExpVar(ListIndex).SubCateg)
 
-                                If TempCategExpVar(aehh).SubCateg(ggg) <> CategExpVar(aehh).SubCateg(ggg) Then
+                                If TempCategExpVar(ListIndex).SubCateg(SubIndex) <> CategExpVar(ListIndex).SubCateg(SubIndex) Then
                                     ChangeTrue = True
                                     GoTo ende
                                 End If
@@ -222,11 +222,11 @@ Partial Public Class frmOptions
             ' on.
             If UBound(TempCurrencies) = UBound(Currencies) Then
 
-                For aehh = 0 To UBound(TempCurrencies)
+                For ListIndex = 0 To UBound(TempCurrencies)
 
                     ' Name, Faktor and Datum are compared pairwise at the same index.
-                    If TempCurrencies(aehh).Name <> Currencies(aehh).Name Or TempCurrencies(aehh).Faktor <> Currencies(aehh).Faktor _
-                       Or TempCurrencies(aehh).Datum <> Currencies(aehh).Datum Then
+                    If TempCurrencies(ListIndex).Name <> Currencies(ListIndex).Name Or TempCurrencies(ListIndex).Faktor <> Currencies(ListIndex).Faktor _
+                       Or TempCurrencies(ListIndex).Datum <> Currencies(ListIndex).Datum Then
                         ChangeTrue = True
                         GoTo ende
                     End If
@@ -257,13 +257,13 @@ Partial Public Class frmOptions
         If Not IsNothing(TableRewPoints) And Not IsNothing(TempTableRewPoints) Then
             If TableRewPoints.Rows.Count = TempTableRewPoints.Rows.Count Then
 
-                For aehh = 0 To TableRewPoints.Rows.Count - 1
+                For ListIndex = 0 To TableRewPoints.Rows.Count - 1
 
-                    If TableRewPoints.Rows(aehh).Item(0) <> TempTableRewPoints.Rows(aehh).Item(0) _
-                    Or TableRewPoints.Rows(aehh).Item(1) <> TempTableRewPoints.Rows(aehh).Item(1) _
-                    Or TableRewPoints.Rows(aehh).Item(2) <> TempTableRewPoints.Rows(aehh).Item(2) _
-                    Or TableRewPoints.Rows(aehh).Item(3) <> TempTableRewPoints.Rows(aehh).Item(3) _
-                    Or TableRewPoints.Rows(aehh).Item(4) <> TempTableRewPoints.Rows(aehh).Item(4) Then
+                    If TableRewPoints.Rows(ListIndex).Item(0) <> TempTableRewPoints.Rows(ListIndex).Item(0) _
+                    Or TableRewPoints.Rows(ListIndex).Item(1) <> TempTableRewPoints.Rows(ListIndex).Item(1) _
+                    Or TableRewPoints.Rows(ListIndex).Item(2) <> TempTableRewPoints.Rows(ListIndex).Item(2) _
+                    Or TableRewPoints.Rows(ListIndex).Item(3) <> TempTableRewPoints.Rows(ListIndex).Item(3) _
+                    Or TableRewPoints.Rows(ListIndex).Item(4) <> TempTableRewPoints.Rows(ListIndex).Item(4) Then
                         ChangeTrue = True
                         GoTo ende
                     End If
