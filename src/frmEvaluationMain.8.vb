@@ -253,7 +253,7 @@ Partial Public Class frmEvaluationMain
                                    PrintFontNormal_Bold, _
                                    Brushes.Black, _
                                    PrinterTextPosY, _
-                                   CSng(CSng(PrintFrame_Chart.Bottom - (0.1 * PrintFrame_Chart.Height) - ((Math.Abs(GraphMin) / (Math.Abs(GraphMin) + GraphMax)) * 0.8 * PrintFrame_Chart.Height)) - (0.02 * PrintFrame_Chart.Height) - Graphic.MeasureString("X", PrintFontNormal_Bold).Height))
+                                   CSng((PrintFrame_Chart.Bottom - (0.1 * PrintFrame_Chart.Height) - ((Math.Abs(GraphMin) / (Math.Abs(GraphMin) + GraphMax)) * 0.8 * PrintFrame_Chart.Height)) - (0.02 * PrintFrame_Chart.Height) - Graphic.MeasureString("X", PrintFontNormal_Bold).Height))
 
                 ' Achse
                 PrinterTextPosY = CSng(PrintFrame_Chart.Left + (PrintFrame_Chart.Width * 0.02))

@@ -418,7 +418,7 @@ Partial Public Class frmHaupt
             If Not lblExpFixSumVal.Text = "" And Not lblExpVarSumVal.Text = "" Then
                 ' CSng parses with the current culture, so the label text must use the same
                 ' decimal separator that Format writes.
-                lblValOvervExp.Text = Format(CSng(CSng(lblExpFixSumVal.Text) + CSng(lblExpVarSumVal.Text)), "0.00")
+                lblValOvervExp.Text = Format(CSng(lblExpFixSumVal.Text) + CSng(lblExpVarSumVal.Text), "0.00")
             Else
                 lblValOvervExp.Text = "0.00"
             End If

@@ -129,14 +129,14 @@ Partial Public Class frmHaupt
             If GridView.RowCount > 0 Then
 
                 ' --- deselect all items
-                For Idy = 0 To CType(GridView.Rows.Count - 1, Integer)
+                For Idy = 0 To GridView.Rows.Count - 1
                     GridView.Rows(Idy).Selected = False
                 Next Idy
 
                 ' --- select current item
                 If SelIdxTable <= Table.Rows.Count - 1 Then
 
-                    For Idy = 0 To CType(GridView.Rows.Count - 1, Integer)
+                    For Idy = 0 To GridView.Rows.Count - 1
                         ' A grid row matches only when all five columns equal the table row's. The
                         ' first match wins, so with duplicate rows the topmost one is selected.
                         If Table.Rows(SelIdxTable).Item(0) = GridView.Rows(Idy).Cells(0).Value And _
@@ -195,7 +195,7 @@ Partial Public Class frmHaupt
 
 
             ' --- find out on which row the click was
-            For Idy = 0 To CType(GridView.Rows.Count - 1, Integer)
+            For Idy = 0 To GridView.Rows.Count - 1
                 ' Both bounds are inclusive, so a click exactly on a border picks the upper row.
                 If ClickY >= MinY And ClickY <= MinY + GridView.Rows(Idy).Height Then
                     SelIdy = Idy
@@ -208,7 +208,7 @@ Partial Public Class frmHaupt
             ' --- keep the currently selected row, if no row was right clicked
             If SelIdy = -1 Then
 
-                For Idy = 0 To CType(GridView.Rows.Count - 1, Integer)
+                For Idy = 0 To GridView.Rows.Count - 1
 
                     If GridView.Rows(Idy).Selected = True Then
                         SelIdy = Idy
@@ -223,7 +223,7 @@ Partial Public Class frmHaupt
             ' --- select clicked item
             If SelIdy > -1 Then
 
-                For Idy = 0 To CType(GridView.Rows.Count - 1, Integer)
+                For Idy = 0 To GridView.Rows.Count - 1
                     GridView.Rows(Idy).Selected = False
                 Next Idy
 
@@ -315,7 +315,7 @@ Partial Public Class frmHaupt
             If Tabelle.Rows.Count > 0 Then
                 ' Duplicates are matched on category, subcategory, amount and currency, with the
                 ' date ignored. The amount is compared as the "0.00" text built above.
-                For Idx = 0 To CType(Tabelle.Rows.Count - 1, Integer)
+                For Idx = 0 To Tabelle.Rows.Count - 1
                     If Tabelle.Rows(Idx).Item(0) = AddRow.Item(0) And _
                        Tabelle.Rows(Idx).Item(1) = AddRow.Item(1) And _
                        Tabelle.Rows(Idx).Item(3) = AddRow.Item(3) And _
@@ -394,11 +394,11 @@ Partial Public Class frmHaupt
 
             If GridView.Rows.Count > 0 And TableCarryOver.Rows.Count > 0 Then
 
-                For Idx = 0 To CType(GridView.Rows.Count - 1, Integer)
+                For Idx = 0 To GridView.Rows.Count - 1
 
                     If GridView.Rows(Idx).Selected Then
 
-                        For Idy = 0 To CType(TableCarryOver.Rows.Count - 1, Integer)
+                        For Idy = 0 To TableCarryOver.Rows.Count - 1
 
                             ' The date column is left out of the match, the same key used when
                             ' adding carry-over entries.
@@ -502,7 +502,7 @@ Partial Public Class frmHaupt
 
                     If GridView.Rows.Count > 0 Then
 
-                        For Idx = 0 To CType(GridView.Rows.Count - 1, Integer)
+                        For Idx = 0 To GridView.Rows.Count - 1
                             If GridView.Rows(Idx).Selected Then
                                 NewRow = TableCarryOver.NewRow
                                 NewRow.Item(0) = GridView.Item(0, Idx).Value
@@ -523,7 +523,7 @@ Partial Public Class frmHaupt
 
                     If GridView.Rows.Count > 0 Then
 
-                        For Idx = 0 To CType(GridView.Rows.Count - 1, Integer)
+                        For Idx = 0 To GridView.Rows.Count - 1
                             If GridView.Rows(Idx).Selected Then
                                 NewRow = TableCarryOver.NewRow
                                 NewRow.Item(0) = GridView.Item(0, Idx).Value
