@@ -748,7 +748,6 @@ Module mdlDataInOut
                     End Select
                     Exit Sub
                 End If
-                StreamReader.Close()
             Catch ex As Exception
                 MsgBox(ex.Message)
             Finally
@@ -797,7 +796,6 @@ Module mdlDataInOut
                     Next
                 End If
             End If
-            StreamWriter.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, MsgTitle)
         Finally
