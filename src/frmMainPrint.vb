@@ -4255,8 +4255,9 @@ Public Class frmMainPrint
             '*******************************************************************************
 
             'Säulen-Breite und Säulen-Abstände...
-            Diagramm_Balken_Width = CSng(Me.PrintFrame_TablePageX.Width * 0.6 / _
-                                         (UBound(Me.Sum_NameExpFix) * 1.5 + 2))
+            If Not IsNothing(Me.Sum_NameExpFix) Then _
+                Diagramm_Balken_Width = CSng(Me.PrintFrame_TablePageX.Width * 0.6 / _
+                                             (UBound(Me.Sum_NameExpFix) * 1.5 + 2))
 
             'Diagramm - Offset
             Diagramm_Balken_Offset = Diagramm_Balken_Width * 0.2
@@ -4492,8 +4493,9 @@ Public Class frmMainPrint
             '*******************************************************************************
 
             'Säulen-Breite und Säulen-Abstände...
-            Diagramm_Balken_Width = CSng(Me.PrintFrame_TablePageX.Width * 0.6 / _
-                                         (UBound(Me.Sum_NameExpVar) * 1.5 + 2))
+            If Not IsNothing(Me.Sum_NameExpVar) Then _
+                Diagramm_Balken_Width = CSng(Me.PrintFrame_TablePageX.Width * 0.6 / _
+                                             (UBound(Me.Sum_NameExpVar) * 1.5 + 2))
 
             'Diagramm - Offset
             Diagramm_Balken_Offset = Diagramm_Balken_Width * 0.2

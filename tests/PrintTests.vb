@@ -84,6 +84,30 @@ Public Class PrintTests
         End Try
     End Sub
 
+    ' The column chart of the distribution, for a month with an income but no expenses: the two
+    ' expense frames stay empty and the print goes on.
+    <Fact>
+    Public Sub MainPrintColumnChartOfIncomeOnly_Prints()
+        NewHome()
+        Dim Main As frmHaupt = StartMain()
+        Dim Before As String() = PdfFiles()
+        Try
+            Main.cmbIncCateg.Text = "Gehalt"
+            EnterAmount(Main.txtIncAmount, "2000")
+            WhenShown(Of frmMainPrint)(Sub(Print)
+                                           Print.chkGraphDistribution.Checked = True
+                                           Print.rdbGraphDistrColumn.Checked = True
+                                           Print.prdMainPrint.Print()
+                                           Print.Close()
+                                       End Sub)
+            Main.tabMenu.SelectedTab = Main.tabHome
+            Main.btnPrint.PerformClick()
+            AssertPrinted(Before, "Gehalt")
+        Finally
+            CloseMain()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub EvaluationPrint_PrintsAPage()
         NewHome()
