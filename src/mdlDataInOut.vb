@@ -725,8 +725,8 @@ Module mdlDataInOut
                         If UBound(datainput) >= 0 Then
                             DataRow = ImportTable.NewRow
                             For x = 0 To UBound(datainput)
-                                If datainput(x) <> "" Then 'Sonderzeichen <br> zurückwandeln
-                                    datainput(x) = Replace(datainput(x), "<br>", vbNewLine)
+                                If datainput(x) <> "" Then 'Sonderzeichen <br> und <semicolon> zurückwandeln
+                                    datainput(x) = Replace(Replace(datainput(x), "<br>", vbNewLine), "<semicolon>", ";")
                                 End If
                                 DataRow(x) = datainput(x)
                             Next
@@ -786,10 +786,10 @@ Module mdlDataInOut
 
                         If ExportTable.Columns.Count > 1 Then
                             For y = 0 To ExportTable.Columns.Count - 2
-                                data = data & Replace(ExportTable.Rows(x)(y), vbNewLine, "<br>") & ";"
+                                data = data & Replace(Replace(ExportTable.Rows(x)(y), vbNewLine, "<br>"), ";", "<semicolon>") & ";"
                             Next
                         End If
-                        data = data & Replace(ExportTable.Rows(x)(ExportTable.Columns.Count - 1) & "", vbNewLine, "<br>")
+                        data = data & Replace(Replace(ExportTable.Rows(x)(ExportTable.Columns.Count - 1) & "", vbNewLine, "<br>"), ";", "<semicolon>")
 
                         StreamWriter.WriteLine(data) 'daten schreiben
 
@@ -834,8 +834,8 @@ Module mdlDataInOut
 
                 If UBound(EinkListeRow) = 1 Then
                     Row = TableShoppingList.NewRow
-                    Row(0) = Trim(EinkListeRow(0))
-                    Row(1) = Trim(EinkListeRow(1))
+                    Row(0) = Trim(Replace(EinkListeRow(0), "<semicolon>", ";"))
+                    Row(1) = Trim(Replace(EinkListeRow(1), "<semicolon>", ";"))
                     TableShoppingList.Rows.Add(Row)
                 End If
             Loop
@@ -857,7 +857,7 @@ Module mdlDataInOut
         StreamWriter = New IO.StreamWriter(IOFS_Options)
         If TableShoppingList.Rows.Count > 0 Then
             For x = 0 To TableShoppingList.Rows.Count - 1
-                TextLine = TableShoppingList.Rows(x).Item(0) & " ; " & TableShoppingList.Rows(x).Item(1)
+                TextLine = Replace(TableShoppingList.Rows(x).Item(0), ";", "<semicolon>") & " ; " & Replace(TableShoppingList.Rows(x).Item(1), ";", "<semicolon>")
                 StreamWriter.WriteLine(TextLine)
             Next
         End If

@@ -166,12 +166,16 @@ Public Class PrintTests
             Main.btnShoppingList.PerformClick()
             Dim List As frmShoppingList = Application.OpenForms.OfType(Of frmShoppingList)().Single()
             List.txtNeuerEintr.Text = "Milch"
-            List.txtBemerkung.Text = "2 l"
+            List.txtBemerkung.Text = "2 l; fettarm"
             List.cmdHinzufuegen.PerformClick()
             List.txtNeuerEintr.Text = "Brot"
             List.cmdHinzufuegen.PerformClick()
             List.prtDocEinkListe.Print()
             AssertPrinted(Before, "Milch")
+            ' Kept with OK and read back when the list opens again, the semicolon too.
+            List.cmdOK.PerformClick()
+            Main.btnShoppingList.PerformClick()
+            Assert.Equal({"Brot|", "Milch|2 l; fettarm"}, TableShoppingList.Rows.Cast(Of DataRow)().Select(Function(Row) Row(0) & "|" & Row(1)).OrderBy(Function(Item) Item))
         Finally
             CloseMain()
         End Try
